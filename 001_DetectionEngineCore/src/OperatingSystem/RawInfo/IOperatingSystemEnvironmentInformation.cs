@@ -1,0 +1,24 @@
+namespace DetectionEngine.Core.OperatingSystem.RawInfo
+{
+	using System;
+	using System.Management;
+
+	/// <summary>
+	/// Operating system values read from the process environment.
+	/// </summary>
+	internal interface IOperatingSystemEnvironmentInformation
+	{
+		#region Properties
+
+		/// <summary>
+		/// Gets the name of the service pack.
+		/// </summary>
+		string ServicePack { get; }
+
+		/// <summary>
+		/// Gets the process architecture.
+		/// </summary>
+		int Architecture { get; }
+		#endregion
+	}
+}

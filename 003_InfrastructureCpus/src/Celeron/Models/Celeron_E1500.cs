@@ -1,0 +1,26 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.Celeron.Models
+{
+    /// <summary>
+    /// Celeron E1500 is not mobile and has a clock speed value of 2.20. It is not ULV because the
+    /// base default applies.
+    /// </summary>
+    public class Celeron_E1500 : CeleronCpuModelBase
+    {
+        public override string Name
+        {
+            get { return "E1500"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get {return 2.20; }
+        }
+    }
+}

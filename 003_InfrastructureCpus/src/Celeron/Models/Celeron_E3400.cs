@@ -1,0 +1,26 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.Celeron.Models
+{
+    /// <summary>
+    /// Celeron E3400 is not mobile and has a clock speed value of 2.60. It is not ULV because the
+    /// base default applies.
+    /// </summary>
+    public class Celeron_E3400 : CeleronCpuModelBase
+    {
+        public override string Name
+        {
+            get { return "E3400"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get {return 2.60; }
+        }
+    }
+}

@@ -1,0 +1,26 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.Core2Duo.Models
+{
+    /// <summary>
+    /// Core 2 Duo E6750 is not mobile and has a clock speed value of 2.66. It is not ULV because
+    /// the base default applies.
+    /// </summary>
+    public class Core2Duo_E6750 : Core2DuoCpuModelBase
+    {
+        public override string Name
+        {
+            get { return "E6750"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get {return 2.66; }
+        }
+    }
+}

@@ -1,0 +1,26 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.Core2Duo.Models
+{
+    /// <summary>
+    /// Core 2 Duo E7600 is not mobile and has a clock speed value of 3.06. It is not ULV because
+    /// the base default applies.
+    /// </summary>
+    public class Core2Duo_E7600 : Core2DuoCpuModelBase
+    {
+        public override string Name
+        {
+            get { return "E7600"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get {return 3.06; }
+        }
+    }
+}

@@ -1,0 +1,32 @@
+using System;
+
+namespace Infrastructure.Cpus.Core2Quad.Models
+{
+    /// <summary>
+    /// Desktop Core 2 Quad entry; the same clock as the Q9505, told apart only by its name.
+    /// </summary>
+    public class Core2Quad_Q9505S : Core2QuadCpuModelBase
+    {
+        #region Overrides of CpuModelBase
+
+        /// <summary>
+        /// The S suffix is the only difference from the Q9505 entry when matching.
+        /// </summary>
+        public override String Name
+        {
+            get { return "Q9505S"; }
+        }
+
+        public override Boolean IsMobile
+        {
+            get { return false; }
+        }
+
+        public override Double ClockSpeed
+        {
+            get { return 2.83; }
+        }
+
+        #endregion
+    }
+}

@@ -1,0 +1,31 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.CoreI3.Models
+{
+    /// <summary>
+    /// Desktop Core i3 entry left at the base's false second-generation flag.
+    /// </summary>
+    public class CoreI3_560 : CoreI3CpuModelBase
+    {
+        #region Overrides of CpuModelBase
+
+        /// <summary>
+        /// Bare model number used both for matching and as the suffix of the display name.
+        /// </summary>
+        public override string Name
+        {
+            get { return "560"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get { return 3.33; }
+        }
+        #endregion
+    }
+}

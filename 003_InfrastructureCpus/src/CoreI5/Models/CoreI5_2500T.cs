@@ -1,0 +1,47 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.CoreI5.Models
+{
+    /// <summary>
+    /// Second-generation desktop Core i5 entry that also accepts "T 2500"; it boosts from a 2.3
+    /// base to 3.3.
+    /// </summary>
+    public class CoreI5_2500T : CoreI5CpuModelBase
+    {
+        #region Overrides of CpuModelBase
+
+        public override string Name
+        {
+            get { return "2500T"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get { return 2.3; }
+        }
+
+        public override double MaxTurboFrequency
+        {
+            get { return 3.3; }
+        }
+
+        /// <summary>
+        /// Ordinal, case-sensitive match on "T 2500" is tried before the base matching.
+        /// </summary>
+        public override bool IsModel(string modelName)
+        {
+            return "T 2500".Equals(modelName) || base.IsModel(modelName);
+        }
+
+        /// <summary>
+        /// Without this override the base would report false.
+        /// </summary>
+        public override bool SecondGeneration { get { return true; } }
+        #endregion
+    }
+}

@@ -1,0 +1,50 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.CoreI5.Models
+{
+    /// <summary>
+    /// Mobile ULV Core i5 entry that also accepts "U 560"; it boosts from a 1.33 base to 2.13.
+    /// </summary>
+    public class CoreI5_560UM : CoreI5CpuModelBase
+    {
+        #region Overrides of CpuModelBase
+
+        public override string Name
+        {
+            get { return "560UM"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return true; }
+        }
+
+        /// <summary>
+        /// Ordinal, case-sensitive match on "U 560" is tried before the base matching.
+        /// </summary>
+        public override bool IsModel(string modelName)
+        {
+            return "U 560".Equals(modelName) || base.IsModel(modelName);
+        }
+
+        /// <summary>
+        /// Marks the part as ultra-low-voltage in addition to mobile.
+        /// </summary>
+        public override bool ULV
+        {
+            get { return true; }
+        }
+
+        public override double ClockSpeed
+        {
+            get { return 1.33; }
+        }
+
+        public override double MaxTurboFrequency
+        {
+            get { return 2.13; }
+        }
+
+        #endregion
+    }
+}

@@ -1,0 +1,36 @@
+using Infrastructure.Cpus;
+
+namespace Infrastructure.Cpus.CoreI5.Models
+{
+    /// <summary>
+    /// Desktop Core i5 entry with the same clocks as the 640, told apart only by name.
+    /// </summary>
+    public class CoreI5_642 : CoreI5CpuModelBase
+    {
+        #region Overrides of CpuModelBase
+
+        /// <summary>
+        /// Bare model number; entries with equal clocks are told apart by this name alone.
+        /// </summary>
+        public override string Name
+        {
+            get { return "642"; }
+        }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get { return 3.06; }
+        }
+
+        public override double MaxTurboFrequency
+        {
+            get { return 3.33; }
+        }
+        #endregion
+    }
+}

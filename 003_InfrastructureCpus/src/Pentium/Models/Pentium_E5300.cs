@@ -1,0 +1,20 @@
+namespace Infrastructure.Cpus.Pentium.Models
+{
+    /// <summary>
+    /// Desktop Pentium; only the base clock is given, with no turbo value.
+    /// </summary>
+    public class Pentium_E5300 : PentiumCpuModelBase
+    {
+        public override string Name { get { return "E5300"; } }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get { return 2.6; }
+        }
+    }
+}

@@ -1,0 +1,20 @@
+namespace Infrastructure.Cpus.Pentium.Models
+{
+    /// <summary>
+    /// Desktop Pentium; only the base clock is given, with no turbo value.
+    /// </summary>
+    public class Pentium_E6800 : PentiumCpuModelBase
+    {
+        public override string Name { get { return "E6800"; } }
+
+        public override bool IsMobile
+        {
+            get { return false; }
+        }
+
+        public override double ClockSpeed
+        {
+            get { return 3.33; }
+        }
+    }
+}

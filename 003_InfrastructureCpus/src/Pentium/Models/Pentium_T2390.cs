@@ -1,0 +1,14 @@
+namespace Infrastructure.Cpus.Pentium.Models
+{
+    /// <summary>
+    /// Mobile model at 1.86 GHz. ULV keeps the base value.
+    /// </summary>
+    public class Pentium_T2390 : PentiumCpuModelBase
+    {
+        public override string Name { get { return "T2390"; } }
+
+        public override bool IsMobile { get { return true; } }
+
+        public override double ClockSpeed { get { return 1.86; } }
+    }
+}

@@ -1,0 +1,35 @@
+namespace Infrastructure.Wireless.WiMax.Models
+{
+    /// <summary>
+    /// Centrino Advanced-N WiMax 6250: a/b/g/n plus WiMax, 300 maximum speed.
+    /// </summary>
+    public class WiMax_6250 : WiMaxModelBase
+    {
+        #region Overrides of WirelessModelBase
+
+        public override string Name
+        {
+            get { return "6250"; }
+        }
+
+        public override string DisplayName
+        {
+            get { return string.Format("Intel® Centrino Advanced-N WiMax {0}", Name); }
+        }
+
+        /// <summary>
+        /// Same flags and speed as the 6150; only Name tells the two apart.
+        /// </summary>
+        public override IWirelessStandards SupportedStandards
+        {
+            get { return new DefaultWirelessStandards(true, true, true, true, true, 300); }
+        }
+
+        public override WirelessBrand Brand
+        {
+            get { return WirelessBrand.Centrino; }
+        }
+
+        #endregion
+    }
+}
