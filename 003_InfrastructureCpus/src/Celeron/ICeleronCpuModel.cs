@@ -1,0 +1,9 @@
+namespace Infrastructure.Cpus.Celeron
+{
+    /// <summary>
+    /// A model of the Celeron family.
+    /// </summary>
+    public interface ICeleronCpuModel : ICpuModel
+    {
+    }
+}

@@ -1,0 +1,9 @@
+namespace Infrastructure.Cpus.Pentium
+{
+    /// <summary>
+    /// A model of the Pentium family.
+    /// </summary>
+    public interface IPentiumCpuModel : ICpuModel
+    {
+    }
+}
