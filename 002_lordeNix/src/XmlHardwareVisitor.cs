@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Xml;
-using DetectionEngine.Core.Audio;
+using DetectionEngine.Core;
 using DetectionEngine.Core.Chipset;
 using DetectionEngine.Core.Cpu;
 using DetectionEngine.Core.Graphics;
@@ -248,7 +248,7 @@ namespace lordeNix
         {
             // Only generic mobile modems are written, each tagged as "3G". Other modem types are
             // skipped, so the modems element can end up empty.
-            if (modem.Type == ModemType.GenericMobileModem)
+            if (modem.Type == ModemType.ThreeG)
             {
                 XmlElement el = _doc.CreateElement("modem");
                 el.SetAttribute("type", "3G");
@@ -418,6 +418,7 @@ namespace lordeNix
 
             XmlElement speed = _doc.CreateElement("maxSpeed");
             if (wirelessAdapter.Model != null) speed.InnerText = wirelessAdapter.Model.SupportedStandards.MaxSpeed.ToString();
+            adapterEl.AppendChild(speed);
 
             _wirelessEl.AppendChild(adapterEl);
         }

@@ -54,7 +54,7 @@ namespace DetectionEngine.Core.Chipset
                 northbridgeFamily = ChipsetFamily.GS45;
             }
             
-            Log.InfoFormat("Northbridge family successfully identifed as: {0}", System.Enum.GetName(typeof(ChipsetFamily), northbridgeFamily));
+            Log.InfoFormat("Northbridge family successfully identifed as: {0}", global::System.Enum.GetName(typeof(ChipsetFamily), northbridgeFamily));
             return northbridgeFamily;
         }
 

@@ -184,12 +184,12 @@ namespace DetectionEngine.Core.Cpu
 
                     // Fix for RPT's incorrect identification of Core i7 Extreme Xnnn family                    
                     if (cpuFamily != null
-                        && cpuFamily.Brand == Brand.CorePro
+                        && cpuFamily.Brand == Brand.CoreI7
                         && cpuWmiInfo.Description.Contains("X")) // Case sensitive. Exclude Extreme CPUs with capital X prefix like X3220
                     {
                         foreach (var family in AvailableFamilies)
                         {
-                            if (family.Brand == Brand.CoreXtreme)
+                            if (family.Brand == Brand.CoreI7Extreme)
                             {
                                 cpuFamily = family;
                                 break;
@@ -229,13 +229,13 @@ namespace DetectionEngine.Core.Cpu
 
                 // Fix for RPT's incorrect identification of Core i7 Extreme Xnnn family.
                 if (cpuFamily != null 
-                    && cpuFamily.Brand == Brand.CorePro
+                    && cpuFamily.Brand == Brand.CoreI7
                     && match.Groups["model"].Success
                     && match.Groups["model"].Value.Contains("X")) // Case sensitive. Exclude Extreme CPUs with capital X prefix like X3220
                 {
                     foreach (var family in AvailableFamilies)
                     {
-                        if (family.Brand == Brand.CoreXtreme)
+                        if (family.Brand == Brand.CoreI7Extreme)
                         {
                             cpuFamily = family;
                             break;

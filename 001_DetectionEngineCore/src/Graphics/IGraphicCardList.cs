@@ -2,7 +2,7 @@ namespace DetectionEngine.Core.Graphics
 {
 	#region Using Directives
 
-	using System.Collections.Generic;
+	using global::System.Collections.Generic;
 
 	#endregion
 

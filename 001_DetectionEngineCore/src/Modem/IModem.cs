@@ -1,6 +1,6 @@
 namespace DetectionEngine.Core.Modem
 {
-	using System;
+	using global::System;
 	using DetectionEngine.Core;
 	using DetectionEngine.Core.Modem;
 

@@ -2,7 +2,7 @@ namespace DetectionEngine.Core.OperatingSystem
 {
 	#region Using Directives
 
-	using System.Management;
+	using global::System.Management;
 
 	#endregion
 

@@ -34,7 +34,7 @@ namespace DetectionEngine.Core.Chipset.RawInfo
 
                 Log.Info("Chipset information loaded successfully from CPU-Z.");
             }
-            catch (System.Exception exc)
+            catch (global::System.Exception exc)
             {
                 Log.Error("Exception while loading chipset information from CPU-Z.", exc);
             }

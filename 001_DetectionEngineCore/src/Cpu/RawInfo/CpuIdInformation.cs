@@ -45,7 +45,7 @@ namespace DetectionEngine.Core.Cpu.RawInfo
                     Log.Error("Error while loading CPU information from CPU-ID. No processors were found.");
                 }
             }
-            catch (System.Exception ex)
+            catch (global::System.Exception ex)
             {
                 Log.Error("Exception while loading CPU information from CPU-Z.", ex);
             }

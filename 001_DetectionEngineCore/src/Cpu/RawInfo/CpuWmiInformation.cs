@@ -40,7 +40,7 @@ namespace DetectionEngine.Core.Cpu.RawInfo
                     Log.Error("Error while loading CPU information from WMI. No results were returned.");
                 }
             }
-            catch (System.Exception exc)
+            catch (global::System.Exception exc)
             {
                 Log.Error("Exception while loading CPU information from WMI.", exc);
             }

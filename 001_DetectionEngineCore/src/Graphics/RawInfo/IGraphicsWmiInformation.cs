@@ -1,7 +1,7 @@
 namespace DetectionEngine.Core.Graphics.RawInfo
 {
-	using System.Collections.Generic;
-	using System.Management;
+	using global::System.Collections.Generic;
+	using global::System.Management;
 
 	/// <summary>
 	/// Abstracts the Win32_VideoController.

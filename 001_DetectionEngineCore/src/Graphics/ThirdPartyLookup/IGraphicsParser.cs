@@ -1,6 +1,6 @@
 namespace DetectionEngine.Core.Graphics.ThirdPartyLookup
 {
-	using System.IO;
+	using global::System.IO;
 
 	/// <summary>
 	/// Turns one third-party graphics lookup list into a GraphicsList.

@@ -1,6 +1,6 @@
 namespace DetectionEngine.Core.Graphics.ThirdPartyLookup
 {
-	using System.IO;
+	using global::System.IO;
 
 	/// <summary>
 	/// Gives the names of the lookup lists and opens each one by name.

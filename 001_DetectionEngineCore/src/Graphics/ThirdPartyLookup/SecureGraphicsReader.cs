@@ -1,5 +1,4 @@
 using Infrastructure.Signing;
-using Infrastructure.Signing.KeyManagement;
 using log4net;
 using System;
 using System.IO;

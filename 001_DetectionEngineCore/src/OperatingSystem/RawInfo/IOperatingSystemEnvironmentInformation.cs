@@ -1,7 +1,7 @@
 namespace DetectionEngine.Core.OperatingSystem.RawInfo
 {
-	using System;
-	using System.Management;
+	using global::System;
+	using global::System.Management;
 
 	/// <summary>
 	/// Operating system values read from the process environment.

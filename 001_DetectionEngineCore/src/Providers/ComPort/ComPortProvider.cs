@@ -166,7 +166,7 @@ namespace DetectionEngine.Core.Providers.ComPort
                 {
                     Log.Debug("    ERROR: Timeout occured reading/writing to port: " + portName, wtfe);
                 }
-                catch (System.IO.IOException ioe)
+                catch (global::System.IO.IOException ioe)
                 {
                     Log.Debug("    ERROR: Port probably doesn't exists: " + portName, ioe);
                 }

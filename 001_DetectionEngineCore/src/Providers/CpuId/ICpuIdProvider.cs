@@ -1,6 +1,6 @@
 namespace DetectionEngine.Core.Providers.CpuId
 {
-	using System;
+	using global::System;
 	using DetectionEngine.Core.Providers.CpuId.Models;
 
 	/// <summary>

@@ -1,0 +1,21 @@
+namespace DetectionEngine.Core.Providers.CpuId.Models
+{
+    /// <summary>
+    /// Mainboard read through the CPUID SDK.
+    /// </summary>
+    internal class CpuID_Mainboard : IVisitableCpuIDEntity
+    {
+        public string Vendor { get; set; }
+
+        public string Model { get; set; }
+
+        public string Revision { get; set; }
+
+        public string SerialNumber { get; set; }
+
+        public void Accept(ICpuIDEntityVisitor entityVisitor)
+        {
+            entityVisitor.Visit(this);
+        }
+    }
+}

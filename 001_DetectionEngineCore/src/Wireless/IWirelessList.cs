@@ -1,0 +1,11 @@
+using System.Collections.Generic;
+
+namespace DetectionEngine.Core.Wireless
+{
+    /// <summary>
+    /// The wireless adapters found on the machine.
+    /// </summary>
+    public interface IWirelessList : IEnumerable<IWirelessAdapter>, IVisitable
+    {
+    }
+}
