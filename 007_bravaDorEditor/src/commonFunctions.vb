@@ -2181,7 +2181,7 @@ Module commonFunctions
             tr.Close()
 
             If bFileIsEncrypted Then
-                sMessageEncrypted = oCrypto.DecryptString128Bit(sMessageEncrypted, "")
+                sMessageEncrypted = oCrypto.DecryptString128Bit(sMessageEncrypted, "ENCRYPTION_KEY_PLACEHOLDER")
             End If
 
             oXmlParameters.LoadXml(sMessageEncrypted)

@@ -84,7 +84,7 @@ Public Class frmManageParameters
             sBufferString = sr.ReadToEnd
 
             'decrypt the buffer string and write to DEcrypted file
-            sBufferString = oCrypto.DecryptString128Bit(sBufferString, "")
+            sBufferString = oCrypto.DecryptString128Bit(sBufferString, "ENCRYPTION_KEY_PLACEHOLDER")
 
             File.WriteAllText(gsProjectDir & "\xml\bravaDorEditorSecurity_decrypt.txt", sBufferString)
 
