@@ -812,7 +812,7 @@ Module commonFunctions
             oXmlHelper.bSetNodeValue(oXMLDoc, "project/name", sProjectName, xmlHelper.enumThrowException.doNotThrowException)
 
             Dim sPath As String = sGetProjectDir(sProjectPath, sProjectName)
-            sPath = sProjectPath & "\" & sProjectName
+            sPath = sProjectPath & "\" & sPath
 
             oXmlHelper.bSetNodeValue(oXMLDoc, "project/directory", sPath, xmlHelper.enumThrowException.doNotThrowException)
             oXmlHelper.bSetNodeValue(oXMLDoc, "project/lastUpdateDate", Date.Now.ToString, xmlHelper.enumThrowException.doNotThrowException)
@@ -1705,7 +1705,8 @@ Module commonFunctions
                                 End If
                             Else
                                 'No match found for that locale
-                                oCurrentLanguageNode.AppendChild(oImportLanguageNode)
+                                oTempNode = oCurrentLanguageNode.SelectSingleNode("customContent").AppendChild(goLanguagesXML.ImportNode(oImportLanguageNode, True))
+                                oXmlHelper.bSetAttributeValue(oTempNode, "", "name", sNewCustomContentName, xmlHelper.enumThrowException.doNotThrowException)
                             End If
                         Next
                     End If
@@ -1842,7 +1843,8 @@ Module commonFunctions
                                     End If
                                 Else
                                     'No match found for that locale
-                                    oCurrentLanguageNode.AppendChild(oImportLanguageNode)
+                                    oTempNode = oCurrentLanguageNode.SelectSingleNode("externalModules").AppendChild(goLanguagesXML.ImportNode(oImportLanguageNode, True))
+                                    oXmlHelper.bSetAttributeValue(oTempNode, "", "name", sNewModuleName, xmlHelper.enumThrowException.doNotThrowException)
                                 End If
                             Next
                         End If
@@ -1950,7 +1952,8 @@ Module commonFunctions
                             End If
                         Else
                             'No match found for that locale
-                            oCurrentLanguageNode.AppendChild(oImportLanguageNode)
+                            oTempNode = oCurrentLanguageNode.SelectSingleNode("customBiosItems").AppendChild(goLanguagesXML.ImportNode(oImportLanguageNode, True))
+                            oXmlHelper.bSetNodeValue(oTempNode, "name", sNewnodeName, xmlHelper.enumThrowException.doNotThrowException)
                         End If
                     Next
                 End If

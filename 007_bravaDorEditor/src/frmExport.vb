@@ -126,10 +126,9 @@ Public Class frmExport
             If CType(Me.ParentForm, frmMain).bIsDirty = True Then
                 answer = MsgBox(My.Resources.msgSaveProjectWarning, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, gsAPPLICATION_TITLE)
                 ' Answering No abandons the export; nothing is exported from an unsaved project.
-                ' The reset below clears this form's flag, not frmMain's.
                 If answer = vbYes Then
                     commonFunctions.bSaveProject()
-                    bIsDirty = False
+                    CType(Me.ParentForm, frmMain).bIsDirty = False
                 Else
                     Exit Sub
                 End If

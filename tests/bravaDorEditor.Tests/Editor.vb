@@ -18,7 +18,7 @@ Public Module Editor
         bravaDorEditor.goProjectXML.Load(bravaDorEditor.gsLivePath & "projects.xml")
         bravaDorEditor.bLoadParametersXml(bravaDorEditor.goParametersXML, bravaDorEditor.gsLivePath, "bravaDorEditorParameters.txt", False)
         Assert.True(bravaDorEditor.bCreateNewProject(sName, sFolder, bravaDorEditor.frmNewProject.enumMode.newProject))
-        Return Path.Combine(sFolder, sName)
+        Return bravaDorEditor.gsProjectDir
     End Function
 
 End Module
