@@ -292,11 +292,9 @@ Public Class frmAccessRights
                                 Case "frmFactTag" : chkFactTag2.Checked = bCheckType
                                 Case "frmPrice" : chkPrice2.Checked = bCheckType
                                 Case "frmQuickAccessMenu" : chkQuickAccessMenu2.Checked = bCheckType
-                                ' Tier 3 reads the login-password right from the value named
-                                ' "frmLogin", not "frmSecurity" as tier 2 does. The matching case
-                                ' in Set_AccessRight_Areas must use the same name, or the box
-                                ' loads and saves different entries.
-                                Case "frmLogin" : chkSecurity2.Checked = bCheckType
+                                ' The matching case in Set_AccessRight_Areas must use the same
+                                ' name, or the box loads and saves different entries.
+                                Case "frmSecurity" : chkSecurity2.Checked = bCheckType
                                 Case Else
                             End Select
                         End If
@@ -362,9 +360,9 @@ Public Class frmAccessRights
                             Case "frmFactTag" : oXmlHelper.bSetNodeValue(globalVars.goProjectParametersXML, "parameters/parameter[name='" & sTierType & "']/values/value[name='" & sValue & "']/allowed", chkFactTag2.Checked.ToString.ToLower, xmlHelper.enumThrowException.doNotThrowException)
                             Case "frmPrice" : oXmlHelper.bSetNodeValue(globalVars.goProjectParametersXML, "parameters/parameter[name='" & sTierType & "']/values/value[name='" & sValue & "']/allowed", chkPrice2.Checked.ToString.ToLower, xmlHelper.enumThrowException.doNotThrowException)
                             Case "frmQuickAccessMenu" : oXmlHelper.bSetNodeValue(globalVars.goProjectParametersXML, "parameters/parameter[name='" & sTierType & "']/values/value[name='" & sValue & "']/allowed", chkQuickAccessMenu2.Checked.ToString.ToLower, xmlHelper.enumThrowException.doNotThrowException)
-                            ' Must match the "frmLogin" name read in Show_AccessRight_Areas; tier
-                            ' 2 uses "frmSecurity" for the same checkbox.
-                            Case "frmLogin" : oXmlHelper.bSetNodeValue(globalVars.goProjectParametersXML, "parameters/parameter[name='" & sTierType & "']/values/value[name='" & sValue & "']/allowed", chkSecurity2.Checked.ToString.ToLower, xmlHelper.enumThrowException.doNotThrowException)
+                            ' Must match the "frmSecurity" name read in Show_AccessRight_Areas,
+                            ' which the menu's bHasPermission("frmSecurity") asks for.
+                            Case "frmSecurity" : oXmlHelper.bSetNodeValue(globalVars.goProjectParametersXML, "parameters/parameter[name='" & sTierType & "']/values/value[name='" & sValue & "']/allowed", chkSecurity2.Checked.ToString.ToLower, xmlHelper.enumThrowException.doNotThrowException)
                             Case Else
                         End Select
 

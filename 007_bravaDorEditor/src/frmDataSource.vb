@@ -341,12 +341,12 @@ Public Class frmDataSource
             ' any file is written.
             oProductDataXml.LoadXml(sProductData)
 
+            ' Saved to the project's Xml folder, as bSaveProject does: at store level the live
+            ' Assets folder, otherwise the project's own (absolute) folder.
             If giSecurityLevel = enumSecurityLevel.store Then
-                ' Store-level users save without the Projects folder in the path. Other levels
-                ' save under it.
                 oProductDataXml.Save(gsLivePath & gsProjectDir & "\Xml\productData.xml")
             Else
-                oProductDataXml.Save(gsLivePath & "Projects\" & gsProjectDir & "\Xml\productData.xml")
+                oProductDataXml.Save(gsProjectDir & "\Xml\productData.xml")
             End If
             ' The in-memory document is reloaded only after the save succeeds. A failed save
             ' leaves it unchanged.

@@ -134,12 +134,11 @@ Public Class frmExternalModule
             deleteExternalModule()
             deleteExternalModuleLanguage()
             'NEW_IPOSN-6 Delete any reference to this external module from the quick access menu
-            Dim oItem As XmlNode = goSettingsXML.SelectSingleNode("settings/quickAccessMenu/item[@name='" & msExternalModule & "'][@type='external']")
             ' This lookup and the removals above must run before the combo is repopulated, because
             ' repopulating selects the first item and replaces msExternalModule.
-            If Not oItem Is Nothing Then
-                goSettingsXML.SelectSingleNode("settings/quickAccessMenu").RemoveChild(oItem)
-            End If
+            For Each oItem As XmlNode In goSettingsXML.SelectNodes("settings/quickAccessMenu/*/item[@name='" & msExternalModule & "'][@type='external']")
+                oItem.ParentNode.RemoveChild(oItem)
+            Next
             'Repopulate the combo
             populateExternalModuleCombo()
             'Close all dependant forms
@@ -487,17 +486,10 @@ Public Class frmExternalModule
         Dim oModuleNode As XmlNode
         Dim sValue As String = ""
 
-        If Not goLanguagesXML.SelectSingleNode("languages/language/externalModules/platforms/" & sFormFactor) Is Nothing Then
-            For Each oModuleNode In goLanguagesXML.SelectSingleNode("languages/language/externalModules/platforms/" & sFormFactor).ChildNodes
-                oXmlHelper.bGetAttributeValue(oModuleNode, "", "name", sValue, xmlHelper.enumThrowException.doNotThrowException)
-                If sValue = msExternalModule Then
-                    ' As above, only the first match per form factor is removed from
-                    ' languages.xml.
-                    oModuleNode.ParentNode.RemoveChild(oModuleNode)
-                    Exit For
-                End If
-            Next
-        End If
+        ' Languages hold one externalModules/module per module, whatever its form factor.
+        For Each oModuleNode In goLanguagesXML.SelectNodes("languages/language/externalModules/module[@name='" & msExternalModule & "']")
+            oModuleNode.ParentNode.RemoveChild(oModuleNode)
+        Next
         Call bCloseDependantForms(enumCloseDependantForms.other)
     End Function
     Public Function bAddNewExternalModule(ByVal sExternalModule As String, ByVal sExternalModuleDisplayName As String) As Boolean
@@ -508,8 +500,8 @@ Public Class frmExternalModule
 
         Try
             'Make sure that the new external module name is unique
-            For Each oFormFactor As XmlNode In goSettingsXML.SelectSingleNode("settings/externalModules/platforms").ChildNodes
-                oXmlHelper.bGetAttributeValue(oFormFactor, "module", "name", sValue, xmlHelper.enumThrowException.doNotThrowException)
+            For Each oFormFactorModule As XmlNode In goSettingsXML.SelectNodes("settings/externalModules/platforms/*/module")
+                oXmlHelper.bGetAttributeValue(oFormFactorModule, "", "name", sValue, xmlHelper.enumThrowException.doNotThrowException)
                 ' The name comparison ignores case. On a duplicate the function returns False and
                 ' changes nothing.
                 If sValue.ToLower = sExternalModule.ToLower Then
@@ -518,7 +510,7 @@ Public Class frmExternalModule
                     bAddNewExternalModule = False
                     Exit Function
                 End If
-            Next oFormFactor
+            Next oFormFactorModule
 
             'Set the external module name
             msExternalModule = sExternalModule

@@ -675,10 +675,10 @@ Public Class frmQuickAccessMenu
                     For Each oXmlNode2 In oXmlNodeList
                         oXmlHelper.bGetAttributeValue(oXmlNode2, "", "name", sName, xmlHelper.enumThrowException.doNotThrowException)
                         ' A restored custom content item is kept only if some playlist in
-                        ' goPlayListXML has a 'customContent' item with a filterItem of that name.
+                        ' goPlayListXML has a custom content item of that name.
                         ' settings/customContent, which populateForm offers items from, is not
                         ' consulted.
-                        oXmlNode = globalVars.goPlayListXML.SelectSingleNode("playlist/playlist/item[.='customContent']/filterItem[@name='" & sName & "']")
+                        oXmlNode = globalVars.goPlayListXML.SelectSingleNode("playlist/playlist/item[@type='customContent'][.='" & sName & "']")
                         If oXmlNode Is Nothing Then
                             If Me.miGeneration = enumGeneration.first Then
                                 globalVars.goSettingsXML.SelectSingleNode("settings/quickAccessMenu/firstGeneration").RemoveChild(oXmlNode2)
