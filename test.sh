@@ -14,7 +14,7 @@ for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
     *Editor*) run=(xvfb-run -a mono) ;;
     *) run=(mono) ;;
   esac
-  "${run[@]}" "$runner" "$dll" -parallel none -noshadow 2>&1 | tee -a "$log" || status=1
+  timeout 900 "${run[@]}" "$runner" "$dll" -parallel none -noshadow 2>&1 | tee -a "$log" || status=1
 done
 # One closing line over every tests assembly.
 awk '/Total: /{for(i=1;i<=NF;i++){v=$(i+1); gsub(/,/,"",v); if($i=="Total:")t+=v; if($i=="Errors:")e+=v; if($i=="Failed:")f+=v; if($i=="Skipped:")s+=v}} END{printf "%d passed, %d failed, %d skipped\n", t-e-f-s, e+f, s}' "$log"

@@ -46,13 +46,13 @@ Public Class frmManageParameters
 
         Try
             'Read the decrypted text file
-            sr = File.OpenText(gsProjectDir & "\xml\bravaDorEditorSecurity_decrypt.txt")
+            sr = File.OpenText(gsProjectDir & "\Xml\bravaDorEditorSecurity_decrypt.txt")
             sBufferString = sr.ReadToEnd
 
             'Encrypt the buffer string and write to encrypted file
             sBufferString = oCrypto.EncryptString128Bit(sBufferString, "ENCRYPTION_KEY_PLACEHOLDER")
 
-            File.WriteAllText(gsProjectDir & "\xml\bravaDorEditorSecurity.txt", sBufferString)
+            File.WriteAllText(gsProjectDir & "\Xml\bravaDorEditorSecurity.txt", sBufferString)
 
             'Close open file
             sr.Close()
@@ -80,13 +80,13 @@ Public Class frmManageParameters
         'Decrypt the bravadorEditorSecurity.txt file to a new .txt file so can be edited.
         Try
             'Read the encrypted text file
-            sr = File.OpenText(gsProjectDir & "\xml\bravaDorEditorSecurity.txt")
+            sr = File.OpenText(gsProjectDir & "\Xml\bravaDorEditorSecurity.txt")
             sBufferString = sr.ReadToEnd
 
             'decrypt the buffer string and write to DEcrypted file
             sBufferString = oCrypto.DecryptString128Bit(sBufferString, "ENCRYPTION_KEY_PLACEHOLDER")
 
-            File.WriteAllText(gsProjectDir & "\xml\bravaDorEditorSecurity_decrypt.txt", sBufferString)
+            File.WriteAllText(gsProjectDir & "\Xml\bravaDorEditorSecurity_decrypt.txt", sBufferString)
 
             'Close open file
             sr.Close()

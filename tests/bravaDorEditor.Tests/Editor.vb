@@ -14,11 +14,30 @@ Public Module Editor
     ''' project named sName from the template.
     ''' </summary>
     Public Function sCreateProject(ByVal sName As String) As String
+        StartAnswering()
         Dim sFolder As String = sNewProjectFolder()
         bravaDorEditor.goProjectXML.Load(bravaDorEditor.gsLivePath & "projects.xml")
         bravaDorEditor.bLoadParametersXml(bravaDorEditor.goParametersXML, bravaDorEditor.gsLivePath, "bravaDorEditorParameters.txt", False)
         Assert.True(bravaDorEditor.bCreateNewProject(sName, sFolder, bravaDorEditor.frmNewProject.enumMode.newProject))
         Return bravaDorEditor.gsProjectDir
+    End Function
+
+    ''' <summary>
+    ''' Shows a screen as a child of the editor's main window, as the left-hand menu does. Its
+    ''' WebBrowser, which renders nothing under Mono and throws while a dialog disables the forms
+    ''' in a test run, is taken off.
+    ''' </summary>
+    Public Function oOpen(Of T As Form)(ByVal oForm As T) As T
+        Dim oMain As bravaDorEditor.frmMain = bravaDorEditor.My.MyProject.Forms.frmMain
+        oMain.Show()
+        oMain.closeAllChildForms()
+        oForm.MdiParent = oMain
+        oForm.Show()
+        For Each oBrowser As WebBrowser In oForm.Controls.OfType(Of WebBrowser)().ToList()
+            oForm.Controls.Remove(oBrowser)
+        Next
+        Application.DoEvents()
+        Return oForm
     End Function
 
 End Module

@@ -5,7 +5,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainWindowLoadsTheLiveFolderAndShowsTheWelcomeScreen()
-        Dim oMain As frmMain = bravaDorEditor.My.MyProject.Forms.frmMain
+        Dim oMain As New frmMain
         oMain.Show()
         Application.DoEvents()
         Try
@@ -16,8 +16,7 @@ Public Class StartTests
             Assert.IsType(Of frmWelcome)(oMain.MdiChildren(0))
             Assert.False(oMain.SaveProjectToolStripMenuItem.Enabled)
         Finally
-            oMain.closeAllChildForms()
-            oMain.Hide()
+            oMain.Dispose()
         End Try
     End Sub
 
