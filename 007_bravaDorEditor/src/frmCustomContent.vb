@@ -259,7 +259,9 @@ Public Class frmCustomContent
     ''' flag before selecting the new item, so anything unsaved at that point would be lost.
     ''' </summary>
     Private Sub btnAddNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddNew.Click
-        bSaveCustomContentItem()
+        If msContentItem <> "" Then
+            bSaveCustomContentItem()
+        End If
         commonFunctions.bCloseDependantForms(enumCloseDependantForms.other)
 
         ' Show form to allow content data to be entered

@@ -8,7 +8,8 @@ Public Module Dialogs
 
     Private moTimer As Timer
     Private mvAnswer As DialogResult = DialogResult.OK
-    Private moOnDialog As Action(Of Form)
+    Private moOnDialog As Func(Of Form, Boolean)
+    Private ReadOnly moHandled As New HashSet(Of Form)
     Private mlstTexts As New List(Of String)
 
     Public Sub StartAnswering()
@@ -21,20 +22,23 @@ Public Module Dialogs
 
     Private Sub answerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If oForm.Modal Then
+            If oForm.Modal AndAlso Not moHandled.Contains(oForm) Then
                 mlstTexts.Add(String.Join(" ", oForm.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance) _
                     .Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(oForm)))))
-                If moOnDialog IsNot Nothing Then moOnDialog(oForm)
-                oForm.DialogResult = mvAnswer
+                If moOnDialog IsNot Nothing AndAlso moOnDialog(oForm) Then
+                    moHandled.Add(oForm)
+                Else
+                    oForm.DialogResult = mvAnswer
+                End If
             End If
         Next
     End Sub
 
     ''' <summary>
-    ''' Runs the action, answering its dialogs with vAnswer after oOnDialog has seen each; returns
-    ''' the dialogs' texts.
+    ''' Runs the action, answering its dialogs with vAnswer after oOnDialog has seen each (a dialog
+    ''' for which oOnDialog returns True is left to close itself); returns the dialogs' texts.
     ''' </summary>
-    Public Function lstAnswer(ByVal vAnswer As DialogResult, ByVal oAction As Action, Optional ByVal oOnDialog As Action(Of Form) = Nothing) As List(Of String)
+    Public Function lstAnswer(ByVal vAnswer As DialogResult, ByVal oAction As Action, Optional ByVal oOnDialog As Func(Of Form, Boolean) = Nothing) As List(Of String)
         StartAnswering()
         mvAnswer = vAnswer
         moOnDialog = oOnDialog
@@ -46,6 +50,31 @@ Public Module Dialogs
             moOnDialog = Nothing
         End Try
         Return mlstTexts
+    End Function
+
+    ''' <summary>
+    ''' A dialog handler that fills a dialog of type T and clicks its save button once the timer
+    ''' has returned, so that the dialog's own message boxes are answered too.
+    ''' </summary>
+    Public Function oFill(Of T As Form)(ByVal oFillIn As Action(Of T), ByVal oSave As Func(Of T, Button)) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim oDialog As T = TryCast(f, T)
+                   If oDialog Is Nothing Then Return False
+                   oFillIn(oDialog)
+                   oDialog.BeginInvoke(Sub() oSave(oDialog).PerformClick())
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>
+    ''' A dialog handler that picks a colour in the colour picker before it is answered.
+    ''' </summary>
+    Public Function oPick(ByVal cColour As Color) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim oPicker As ColorPicker.cp = TryCast(f, ColorPicker.cp)
+                   If oPicker IsNot Nothing Then oPicker.RGB = cColour
+                   Return False
+               End Function
     End Function
 
 End Module

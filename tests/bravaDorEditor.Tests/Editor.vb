@@ -41,3 +41,23 @@ Public Module Editor
     End Function
 
 End Module
+
+''' <summary>
+''' Base of the editor's test classes: every form a test opened is disposed after it, and closed
+''' dialogs are finalized, so that none is left for Mono to finalize when the test domain unloads.
+''' </summary>
+Public MustInherit Class EditorTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            For Each oOwned As Form In oForm.OwnedForms
+                oOwned.Dispose()
+            Next
+            oForm.Dispose()
+        Next
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
+End Class

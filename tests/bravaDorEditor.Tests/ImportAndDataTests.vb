@@ -1,6 +1,7 @@
 Imports bravaDorEditor
 
 Public Class ImportAndDataTests
+    Inherits EditorTest
 
     ''' <summary>
     ''' A version 1 export folder; the links stand for the case mixes its readers use.

@@ -1,6 +1,7 @@
 Imports bravaDorEditor
 
 Public Class ProjectJobTests
+    Inherits EditorTest
 
     <Fact>
     Public Sub NewProjectCopiesTheTemplateRegistersAndOpensIt()

@@ -5,6 +5,7 @@ Imports bravaDorEditor
 ''' Each left-hand menu screen on an open project: its edits reach the project's documents.
 ''' </summary>
 Public Class ScreenTests
+    Inherits EditorTest
 
     ''' <summary>
     ''' Raises a control's event through the screen's own handler, as a click on it does.
@@ -45,7 +46,7 @@ Public Class ScreenTests
         oForm.ofLogoImage.FileName = sImage
         lstAnswer(DialogResult.OK, Sub() oForm.btnBrows.PerformClick())
         oForm.chkstoreLogoOnBar.Checked = True
-        lstAnswer(DialogResult.OK, Sub() Invoke(oForm, "lblPickColor1_Click", oForm.lblPickColor1, EventArgs.Empty), Sub(f) CType(f, ColorPicker.cp).RGB = Color.FromArgb(255, 0, 0))
+        lstAnswer(DialogResult.OK, Sub() Invoke(oForm, "lblPickColor1_Click", oForm.lblPickColor1, EventArgs.Empty), oPick(Color.FromArgb(255, 0, 0)))
         oForm.bSaveRetailerLogo()
         Assert.Equal("shop.png", goSettingsXML.SelectSingleNode("settings/storeLogo").InnerText)
         Assert.Equal("true", goSettingsXML.SelectSingleNode("settings/storeLogoOnBar").InnerText)
@@ -58,7 +59,7 @@ Public Class ScreenTests
         sCreateProject("Colours")
         Dim oForm As frmColours = oOpen(New frmColours)
         oForm.dgColours.CurrentCell = oForm.dgColours(2, 0)
-        lstAnswer(DialogResult.OK, Sub() Invoke(oForm, "dgColours_CellClick", oForm.dgColours, New DataGridViewCellEventArgs(2, 0)), Sub(f) CType(f, ColorPicker.cp).RGB = Color.FromArgb(17, 34, 51))
+        lstAnswer(DialogResult.OK, Sub() Invoke(oForm, "dgColours_CellClick", oForm.dgColours, New DataGridViewCellEventArgs(2, 0)), oPick(Color.FromArgb(17, 34, 51)))
         Assert.Equal("112233", goSettingsXML.SelectSingleNode("settings/colours/colour[name='mainBackground']/rgb").InnerText)
 
         Assert.Single(lstAnswer(DialogResult.Yes, Sub() oForm.btnRestore.PerformClick()))

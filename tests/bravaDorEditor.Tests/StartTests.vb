@@ -2,6 +2,7 @@ Imports System.Collections
 Imports bravaDorEditor
 
 Public Class StartTests
+    Inherits EditorTest
 
     <Fact>
     Public Sub MainWindowLoadsTheLiveFolderAndShowsTheWelcomeScreen()
