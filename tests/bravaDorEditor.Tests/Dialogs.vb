@@ -10,6 +10,7 @@ Public Module Dialogs
     Private mvAnswer As DialogResult = DialogResult.OK
     Private moOnDialog As Func(Of Form, Boolean)
     Private ReadOnly moHandled As New HashSet(Of Form)
+    Private ReadOnly moSeen As New HashSet(Of Form)
     Private mlstTexts As New List(Of String)
 
     Public Sub StartAnswering()
@@ -23,6 +24,7 @@ Public Module Dialogs
     Private Sub answerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
             If oForm.Modal AndAlso Not moHandled.Contains(oForm) Then
+                moSeen.Add(oForm)
                 mlstTexts.Add(String.Join(" ", oForm.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance) _
                     .Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(oForm)))))
                 If moOnDialog IsNot Nothing AndAlso moOnDialog(oForm) Then
@@ -51,6 +53,17 @@ Public Module Dialogs
         End Try
         Return mlstTexts
     End Function
+
+    ''' <summary>
+    ''' Disposes the dialogs answered so far: closing a dialog does not dispose it.
+    ''' </summary>
+    Public Sub DisposeDialogs()
+        For Each oForm As Form In moSeen
+            oForm.Dispose()
+        Next
+        moSeen.Clear()
+        moHandled.Clear()
+    End Sub
 
     ''' <summary>
     ''' A dialog handler that fills a dialog of type T and clicks its save button once the timer

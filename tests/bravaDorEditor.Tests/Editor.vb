@@ -56,6 +56,7 @@ Public MustInherit Class EditorTest
             Next
             oForm.Dispose()
         Next
+        DisposeDialogs()
         GC.Collect()
         GC.WaitForPendingFinalizers()
     End Sub
