@@ -43,6 +43,31 @@ Public Class EditingScreenTests
     End Sub
 
     <Fact>
+    Public Sub CustomContentDisclaimerPerLanguageAndTimedCustomText()
+        sCreateProject("ContentText")
+        Dim oForm As frmCustomContent = oOpen(New frmCustomContent)
+        Assert.True(oForm.bAddNewCustomContentItem("promo", "Promotion"))
+        lstAnswer(DialogResult.OK, Sub() oForm.btnEditLanguagesDisclaimer.PerformClick(),
+                  oFill(Of frmLanguage)(Sub(d) d.dgLanguage.Rows(0).Cells(1).Value = "Terms apply", Function(d) d.btnSave))
+        Assert.Equal("Terms apply", goLanguagesXML.SelectSingleNode("languages/language[@locale='en-us']/customContent/item[@name='promo']/disclaimer").InnerText)
+
+        lstAnswer(DialogResult.OK, Sub() oForm.btnAddNewCustomText.PerformClick(),
+                  oFill(Of frmNewCustomText)(Sub(d)
+                                                 d.txtStartTime.Text = "10:00"
+                                                 d.txtEndTime.Text = "10:30"
+                                                 d.cmbPosition.SelectedIndex = 1
+                                             End Sub, Function(d) d.btnSave))
+        Dim oMessage As XmlNode = goLanguagesXML.SelectSingleNode("languages/language[@locale='en-us']/customContent/item[@name='promo']/message")
+        Assert.Equal("10:30", oMessage.Attributes("endTime").Value)
+        Assert.Equal("middle", oMessage.Attributes("position").Value)
+
+        Dim oText As New frmNewCustomText(oForm, oMessage.Attributes("id").Value, "promo")
+        oText.Show()
+        lstAnswer(DialogResult.Yes, Sub() oText.btnDelete.PerformClick())
+        Assert.Null(goLanguagesXML.SelectSingleNode("languages/language/customContent/item[@name='promo']/message"))
+    End Sub
+
+    <Fact>
     Public Sub FactTagsAddOrderAndANewLookupTagFilledFromADataSource()
         sCreateProject("FactTags")
         Dim oForm As frmFactTag = oOpen(New frmFactTag)
