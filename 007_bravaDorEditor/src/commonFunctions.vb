@@ -1077,7 +1077,7 @@ Module commonFunctions
                 oDirectory = New DirectoryInfo(gsLivePath & "\Assets\Xml\language")
             Else
                 If iLoadType = enumLanguageFileLoadType.import Then
-                    oDirectory = New DirectoryInfo(sProjectDirName & "\Content\Assets\Xml\language")
+                    oDirectory = New DirectoryInfo(sProjectDirName & "\Content\Assets\xml\language")
                 Else
                     oDirectory = New DirectoryInfo(sProjectDirName & "\Xml\language")
                 End If
@@ -1245,8 +1245,6 @@ Module commonFunctions
         Try
             sGetProjectDir = ""
 
-            Dim sProjectDirectoryOriginal As String = sProjectDirectory
-
             sProjectDirectory = sProjectDirectory.Replace("\", "")
             sProjectDirectory = sProjectDirectory.Replace("/", "")
             sProjectDirectory = sProjectDirectory.Replace(":", "")
@@ -1255,6 +1253,8 @@ Module commonFunctions
             sProjectDirectory = sProjectDirectory.Replace("""", "")
             sProjectDirectory = sProjectDirectory.Replace("<", "")
             sProjectDirectory = sProjectDirectory.Replace(">", "")
+
+            Dim sProjectDirectoryOriginal As String = sProjectDirectory
 
             Dim oDirectory As New IO.DirectoryInfo(sProjectPath & "\" & sProjectDirectory)
 
@@ -1439,8 +1439,8 @@ Module commonFunctions
             Dim oXmlDirectoryInfoLanguage As DirectoryInfo
             Dim sSettingsVersion As String = ""
 
-            oXmlDirectoryInfoSettings = New IO.DirectoryInfo(sProjectDirectory & "\content\assets\Xml")
-            oXmlDirectoryInfoLanguage = New IO.DirectoryInfo(sProjectDirectory & "\content\assets\xml\language")
+            oXmlDirectoryInfoSettings = New IO.DirectoryInfo(sProjectDirectory & "\Content\Assets\xml")
+            oXmlDirectoryInfoLanguage = New IO.DirectoryInfo(sProjectDirectory & "\Content\Assets\xml\language")
 
             If oXmlDirectoryInfoSettings.Exists Then
                 If oXmlDirectoryInfoLanguage.Exists Then
@@ -1461,7 +1461,7 @@ Module commonFunctions
                     Return False
                 End If
             Else
-                MsgBox(My.Resources.ResourceManager.GetString("msgImportPathDoesNotExist") & " Path: " & sProjectDirectory & "\content\assets\XML", MsgBoxStyle.Exclamation, gsAPPLICATION_TITLE)
+                MsgBox(My.Resources.ResourceManager.GetString("msgImportPathDoesNotExist") & " Path: " & sProjectDirectory & "\Content\Assets\xml", MsgBoxStyle.Exclamation, gsAPPLICATION_TITLE)
                 Return False
             End If
 
@@ -1510,7 +1510,8 @@ Module commonFunctions
 
             'Data entry
             If IO.File.Exists(sProjectDirectory & "\xml\productData.xml") Then
-                IO.File.Copy(sProjectDirectory & "\xml\productData.xml", gsProjectDir & "\xml\productData.xml", True)
+                IO.File.Copy(sProjectDirectory & "\xml\productData.xml", gsProjectDir & "\Xml\productData.xml", True)
+                goProductDataXML.Load(gsProjectDir & "\Xml\productData.xml")
             End If
 
             'All good.

@@ -141,9 +141,10 @@ Public Class frmColours
 
         ' WHEN CLOSED MAKE SURE TO RESET THE ISDIRTY FOR THIS FORM
         If mbIsDirty = True Then
-            ' The flag is cleared whatever the close reason. Colour changes already written to the
-            ' in-memory settings are not undone here.
+            ' Colour changes are already written to the in-memory settings, so the main form is
+            ' told that they are unsaved.
             mbIsDirty = False
+            CType(Me.ParentForm, frmMain).bIsDirty = True
         End If
     End Sub
 
@@ -228,12 +229,14 @@ Public Class frmColours
                 ' The grid is not among the controls wired by addHandlerToControls, so colour
                 ' edits set the dirty flag directly.
                 bIsDirty = True
+                ' The BackColorChanged handler paints SelectedCells(0) and reads the colour name
+                ' from that cell's row, so the clicked colour cell is made the one selected cell
+                ' first (Mono raises CellClick before it moves the selection).
+                dgColours.ClearSelection()
+                dgColours(2, e.RowIndex).Selected = True
                 'code block for changing colours
                 lblHiddenColour.BackColor = dgColours(2, e.RowIndex).Style.BackColor
                 selectColor(CType(lblHiddenColour, Control))
-                ' This runs only after the picker closes. Until then the clicked colour cell must
-                ' stay selected, because the BackColorChanged handler paints SelectedCells(0) and
-                ' reads the colour name from that cell's row.
                 dgColours.Rows.Item(e.RowIndex).Cells(0).Selected = True
             End If
         End If

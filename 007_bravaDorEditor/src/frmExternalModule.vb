@@ -110,7 +110,11 @@ Public Class frmExternalModule
         End Try
     End Sub
     Private Sub frmExternalModule_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        If mbIsDirty Then
+        If mbIsDirty AndAlso Not mbDeletedModule Then
+            bSaveExternalModule()
+            mbIsDirty = False
+            Call bCloseDependantForms(enumCloseDependantForms.other)
+            DirectCast(Me.ParentForm, frmMain).bIsDirty = True
         End If
     End Sub
     Private Sub cmbExternalModule_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbExternalModule.SelectedIndexChanged

@@ -122,11 +122,13 @@ Public Class frmFactTag
     End Sub
 
     ''' <summary>
-    ''' Only resets the flag. Nothing is saved or prompted here.
+    ''' Fact tag edits are already in the in-memory settings, so the main form is told that they
+    ''' are unsaved.
     ''' </summary>
     Private Sub frmFactTag_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If mbIsDirty Then
             mbIsDirty = False
+            DirectCast(Me.ParentForm, frmMain).bIsDirty = True
         End If
     End Sub
 

@@ -81,6 +81,11 @@ Public Class EditingScreenTests
         oForm.lstSelected.SelectedIndex = 0
         oForm.btnRemove.PerformClick()
         Assert.Equal("Graphics,Memory", sSelected())
+        Dim oMain As frmMain = DirectCast(oForm.MdiParent, frmMain)
+        oMain.bIsDirty = False
+        oForm.Close()
+        Assert.True(oMain.bIsDirty)
+        oForm = oOpen(New frmFactTag)
 
         Dim oNewTag As New frmNewFactTag(oForm, "")
         oNewTag.Show()

@@ -4,20 +4,19 @@ Public Class ImportAndDataTests
     Inherits EditorTest
 
     ''' <summary>
-    ''' A version 1 export folder; the links stand for the case mixes its readers use.
+    ''' A version 1 export folder, with its product data.
     ''' </summary>
     Private Function sVersion1Export(ByVal sVersion As String) As String
         Dim sFolder As String = sNewProjectFolder()
-        Dim sXml As String = Path.Combine(sFolder, "Content", "Assets", "Xml")
+        Dim sXml As String = Path.Combine(sFolder, "Content", "Assets", "xml")
         Directory.CreateDirectory(Path.Combine(sXml, "language"))
         File.WriteAllText(Path.Combine(sXml, "settings.xml"), "<settings version='" & sVersion & "'><colours><colour><name>mainBackground</name><rgb>112233</rgb></colour><colour><name>oldBorder</name><rgb>445566</rgb></colour></colours>" &
                           "<customBiosItems><item locked='false'><name>Warranty</name><type>manual</type></item></customBiosItems><externalModules><platforms><generic/></platforms></externalModules><storeLogo/></settings>")
         File.WriteAllText(Path.Combine(sXml, "playlist.xml"), "<playlist><playlist name='standard'/></playlist>")
         File.WriteAllText(Path.Combine(sXml, "language", "en-us.xml"), "<language locale='en-us'><price><price/><additional>Incl. VAT</additional><rollover/><disclaimer/></price><customContent/><externalModules/>" &
                           "<customBiosItems><item><name>Warranty</name><displayLabel>Warranty</displayLabel><explanation/></item></customBiosItems></language>")
-        Process.Start("ln", "-s Content " & Path.Combine(sFolder, "content")).WaitForExit()
-        Process.Start("ln", "-s Assets " & Path.Combine(sFolder, "Content", "assets")).WaitForExit()
-        Process.Start("ln", "-s Xml " & Path.Combine(sFolder, "Content", "Assets", "xml")).WaitForExit()
+        Directory.CreateDirectory(Path.Combine(sFolder, "xml"))
+        File.WriteAllText(Path.Combine(sFolder, "xml", "productData.xml"), "<productData><product><SKU>V1</SKU></product></productData>")
         Return sFolder
     End Function
 
@@ -44,6 +43,8 @@ Public Class ImportAndDataTests
         Assert.NotNull(goSettingsXML.SelectSingleNode("settings/customBiosItems/item[name='Warranty']"))
         Assert.Equal("Incl. VAT", goLanguagesXML.SelectSingleNode("languages/language[@locale='fr-fr']/price/additional").InnerText)
         Assert.Equal("Warranty", goLanguagesXML.SelectSingleNode("languages/language[@locale='fr-fr']/customBiosItems/item[name='Warranty']/displayLabel").InnerText)
+        Assert.NotNull(goProductDataXML.SelectSingleNode("productData/product[SKU='V1']"))
+        Assert.True(File.Exists(Path.Combine(sProject, "Xml", "productData.xml")))
     End Sub
 
     <Fact>

@@ -13,6 +13,11 @@ Public Class ProjectJobTests
         Dim oProjects As New XmlDocument
         oProjects.Load(gsLivePath & "projects.xml")
         Assert.NotNull(oProjects.SelectSingleNode("projects/project[name='Shop/One']/directory"))
+
+        Dim sSecond As String = sNewProjectFolder()
+        Assert.True(bCreateNewProject("Shop: North/2", sSecond, frmNewProject.enumMode.newProject))
+        Assert.True(bCreateNewProject("Shop: North/2", sSecond, frmNewProject.enumMode.newProject))
+        Assert.Equal("Shop North21", Path.GetFileName(gsProjectDir.Replace("\", "/")))
     End Sub
 
     <Fact>

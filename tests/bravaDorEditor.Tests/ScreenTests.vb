@@ -58,12 +58,16 @@ Public Class ScreenTests
     Public Sub ColoursChangeThroughThePickerAndRestoreFromTheBackup()
         sCreateProject("Colours")
         Dim oForm As frmColours = oOpen(New frmColours)
+        Dim sClicked As String = "settings/colours/colour[name='" & oForm.dgColours(3, 1).Value.ToString() & "']/rgb"
+        Dim sDefault As String = goSettingsXML.SelectSingleNode(sClicked).InnerText
+        ' Another row is selected when the colour cell is clicked, as Mono leaves it.
         oForm.dgColours.CurrentCell = oForm.dgColours(2, 0)
-        lstAnswer(DialogResult.OK, Sub() Invoke(oForm, "dgColours_CellClick", oForm.dgColours, New DataGridViewCellEventArgs(2, 0)), oPick(Color.FromArgb(17, 34, 51)))
-        Assert.Equal("112233", goSettingsXML.SelectSingleNode("settings/colours/colour[name='mainBackground']/rgb").InnerText)
+        lstAnswer(DialogResult.OK, Sub() Invoke(oForm, "dgColours_CellClick", oForm.dgColours, New DataGridViewCellEventArgs(2, 1)), oPick(Color.FromArgb(17, 34, 51)))
+        Assert.Equal("112233", goSettingsXML.SelectSingleNode(sClicked).InnerText)
+        Assert.Equal("003C71", goSettingsXML.SelectSingleNode("settings/colours/colour[name='mainBackground']/rgb").InnerText)
 
         Assert.Single(lstAnswer(DialogResult.Yes, Sub() oForm.btnRestore.PerformClick()))
-        Assert.Equal("003C71", goSettingsXML.SelectSingleNode("settings/colours/colour[name='mainBackground']/rgb").InnerText)
+        Assert.Equal(sDefault, goSettingsXML.SelectSingleNode(sClicked).InnerText)
     End Sub
 
     <Fact>
