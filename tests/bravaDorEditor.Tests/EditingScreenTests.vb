@@ -139,6 +139,10 @@ Public Class EditingScreenTests
         Assert.Null(goSettingsXML.SelectSingleNode("settings/quickAccessMenu//item[@name='beta']"))
         Assert.Null(goLanguagesXML.SelectSingleNode("languages/language/externalModules/module[@name='beta']"))
         Assert.NotNull(goLanguagesXML.SelectSingleNode("languages/language/externalModules/module[@name='alpha']"))
+
+        oForm.txtCommandLineArgs.Text = "/closing"
+        oForm.Close()
+        Assert.Equal("/closing", goSettingsXML.SelectSingleNode("settings/externalModules/platforms/*/module[@name='alpha']/arguments").InnerText)
     End Sub
 
     <Fact>
