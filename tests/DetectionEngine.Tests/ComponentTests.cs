@@ -62,6 +62,7 @@ namespace DetectionEngine.Tests
             Assert.Equal("520M", cpu.Model.Name);
             Assert.True(cpu.IsMobile);
             Assert.Equal(4, cpu.Model.StarRating);
+            Assert.Null(new DetectedCpu(new NoCpuId(), new CpuWmi { Manufacturer = "GenuineIntel" }).Family);
         }
 
         [Fact]

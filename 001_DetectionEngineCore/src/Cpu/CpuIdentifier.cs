@@ -166,7 +166,7 @@ namespace DetectionEngine.Core.Cpu
 
                     // A WMI description of Core(TM)2 Extreme overrides whatever family was taken
                     // from the CPU-Z name.
-                    if (cpuWmiInfo.Description.Contains("Core(TM)2 Extreme"))
+                    if (cpuWmiInfo.Description != null && cpuWmiInfo.Description.Contains("Core(TM)2 Extreme"))
                     {
                         familyString = "Core 2 Extreme";
                         Log.Info("Fixed CPU-Z misidentification of Core 2 Extreme Xnnnn series.");
@@ -185,7 +185,7 @@ namespace DetectionEngine.Core.Cpu
                     // Fix for RPT's incorrect identification of Core i7 Extreme Xnnn family                    
                     if (cpuFamily != null
                         && cpuFamily.Brand == Brand.CoreI7
-                        && cpuWmiInfo.Description.Contains("X")) // Case sensitive. Exclude Extreme CPUs with capital X prefix like X3220
+                        && cpuWmiInfo.Description != null && cpuWmiInfo.Description.Contains("X")) // Case sensitive. Exclude Extreme CPUs with capital X prefix like X3220
                     {
                         foreach (var family in AvailableFamilies)
                         {
@@ -204,11 +204,11 @@ namespace DetectionEngine.Core.Cpu
                 Log.Warn("CPU-Z did not provide a CPU name.");
             }
             // If all else fails try to use WMI to detect the CPU family.
-            if (cpuFamily == null)
+            if (cpuFamily == null && cpuWmiInfo.Description != null)
             {
                 Log.Debug("CPU-Z identification method failed. Attempting WMI identification method for family detection.");
                 Regex regex = new Regex(CpuModelFromProcessorIDString);
-                // WMI Description is not null-checked on this path, unlike in IdentifyModel.
+                // WMI Description is null-checked on this path, as in IdentifyModel.
                 Match match = regex.Match(cpuWmiInfo.Description);
                 if (match.Success)
                 {
