@@ -100,7 +100,9 @@ namespace DetectionEngine.Tests
                     {
                         new WmiGraphicsCard("Intel(R) HD Graphics Family", null, @"PCI\VEN_8086&DEV_0116&SUBSYS_1", 0),
                         new WmiGraphicsCard("NVIDIA GeForce GT 540M", null, @"PCI\VEN_10DE&DEV_0DF4&SUBSYS_1", 1073741824),
-                        new WmiGraphicsCard("Unknown Card", null, @"PCI\VEN_5333&DEV_8D04", 0)
+                        new WmiGraphicsCard("Unknown Card", null, @"PCI\VEN_5333&DEV_8D04", 0),
+                        new WmiGraphicsCard(null, null, @"PCI\VEN_8086&DEV_0116&SUBSYS_1", 0),
+                        new WmiGraphicsCard(null, null, @"PCI\VEN_5333&DEV_8D04", 0)
                     }
                 }, new DetectedOperatingSystem());
                 Assert.Equal(IntelGraphicsAbility.HD3000, cards[0].IntelGraphicsAbility);
@@ -108,6 +110,8 @@ namespace DetectionEngine.Tests
                 Assert.Equal("NVIDIA GeForce GT 540M", cards[1].DisplayName);
                 Assert.False(cards[1].IsIntegrated);
                 Assert.Equal("Unknown Card", cards[2].DisplayName);
+                Assert.Equal(IntelGraphicsAbility.HD3000, cards[3].IntelGraphicsAbility);
+                Assert.Null(cards[4].DisplayName);
             }
         }
 

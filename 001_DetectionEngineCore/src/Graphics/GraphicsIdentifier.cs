@@ -148,7 +148,7 @@ namespace DetectionEngine.Core.Graphics
                             // name and the card is treated as discrete.
                             normalCardName = card.Name;
                             //Virtual Machines might add this to the card name
-                            if (normalCardName.Contains("(Microsoft Corporation WDDM"))
+                            if (normalCardName != null && normalCardName.Contains("(Microsoft Corporation WDDM"))
                             {
                                 microsoftIndex = normalCardName.IndexOf("(Microsoft Corporation WDDM");
                                 normalCardName = normalCardName.Substring(0, microsoftIndex).Trim();
@@ -235,9 +235,9 @@ namespace DetectionEngine.Core.Graphics
             foreach (var gma in IntelGraphicsDeviceIds.GMA)
             {
                 // The name check does not depend on the loop variable, so a card with this exact
-                // name is GMA whatever its device id. A null card name throws here once the G45
-                // and GM45 tables have failed.
-                if (deviceId.Contains(gma) || cardName.Equals( "Intel(R) Graphics Media Accelerator HD"))
+                // name is GMA whatever its device id. A null card name never matches the name
+                // check.
+                if (deviceId.Contains(gma) || string.Equals(cardName, "Intel(R) Graphics Media Accelerator HD"))
                 {
                     return IntelGraphicsAbility.GMA;
                 }
