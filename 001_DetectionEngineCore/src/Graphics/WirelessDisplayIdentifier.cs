@@ -17,6 +17,7 @@ namespace DetectionEngine.Core.Graphics
         private const int ERROR_SUCCESS = 0;
         private const uint HKEY_LOCAL_MACHINE = 0x80000002;
         private const int KEY_ALL_ACCESS = 0xF003F;
+        private const int KEY_READ = 0x20019;
         private const int KEY_WOW64_64KEY = 0x0100;
 
         //these are the external calls to the registry
@@ -42,7 +43,7 @@ namespace DetectionEngine.Core.Graphics
             uint Reserved = 0;
             // KEY_WOW64_64KEY opens the 64-bit view of the Uninstall key even from a 32-bit
             // process. If the open fails, the result is null.
-            if (RegOpenKeyEx(new UIntPtr(HKEY_LOCAL_MACHINE), path, NON_VOLATILE_REGISTRY, KEY_ALL_ACCESS | KEY_WOW64_64KEY, out Hkey) == ERROR_SUCCESS)
+            if (RegOpenKeyEx(new UIntPtr(HKEY_LOCAL_MACHINE), path, NON_VOLATILE_REGISTRY, KEY_READ | KEY_WOW64_64KEY, out Hkey) == ERROR_SUCCESS)
             {
                 uint dwType = 0;
                 uint cbData = 0;
@@ -75,7 +76,7 @@ namespace DetectionEngine.Core.Graphics
             bool match = false;            
             UIntPtr Hkey = UIntPtr.Zero; 
             string path = @"SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"; 
-            if (RegOpenKeyEx(new UIntPtr(HKEY_LOCAL_MACHINE), path, NON_VOLATILE_REGISTRY, KEY_ALL_ACCESS | KEY_WOW64_64KEY, out Hkey) == ERROR_SUCCESS)
+            if (RegOpenKeyEx(new UIntPtr(HKEY_LOCAL_MACHINE), path, NON_VOLATILE_REGISTRY, KEY_READ | KEY_WOW64_64KEY, out Hkey) == ERROR_SUCCESS)
             {
                 uint index = 0;
                 StringBuilder sb = new StringBuilder(2000);
