@@ -49,6 +49,7 @@ namespace Infrastructure.Tests
             Sign("old.dat", "2000-1-1,2099-12-31\nCoreI7,2600K,2\nPentium,E2140,1\n");
             Sign("new.dat", "2010-1-1,2099-12-31\nCoreI7,2600K,4\n");
             Sign("expired.dat", "2000-1-1,2001-1-1\nCoreI5,520M,5\n");
+            Sign("blank.dat", "\n\n");
             var rater = Rater();
             Assert.Equal(4, rater.RateCpu(new CoreI7_2600K()));
             Assert.Equal(1, rater.RateCpu(new Pentium_E2140()));

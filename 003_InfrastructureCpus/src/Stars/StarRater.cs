@@ -86,8 +86,14 @@ namespace Infrastructure.Cpus.Stars
             {
                 var fileStream = starRatingReader.Read(name);
                 var list = starRatingParser.Parse(fileStream);
+                // A null list from the parser is skipped.
+                if (list == null)
+                {
+                    continue;
+                }
+
                 // The file name without its extension becomes the list name, and that name appears
-                // in the log messages. A null list from the parser would throw here.
+                // in the log messages.
                 list.Name = Path.GetFileNameWithoutExtension(name);
                 lists.Add(list);
             }
