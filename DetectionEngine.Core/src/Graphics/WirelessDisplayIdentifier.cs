@@ -55,7 +55,7 @@ namespace DetectionEngine.Core.Graphics
                 StringBuilder sb = new StringBuilder((int)cbData);
                 int ret = RegQueryValueEx(Hkey, "DisplayName", 0, out Reserved, sb, ref cbData);
                 // Any non-zero return, such as a missing DisplayName, leaves the result null.
-                if (ret == 0)
+                if (ret == ERROR_SUCCESS)
                 {
                     displayname = sb.ToString();
                 }
@@ -106,7 +106,7 @@ namespace DetectionEngine.Core.Graphics
                         }
                     }
 
-                } while (result == 0);
+                } while (result == ERROR_SUCCESS);
 
                 RegCloseKey(Hkey);
             }            
