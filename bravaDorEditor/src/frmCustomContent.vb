@@ -879,14 +879,14 @@ Public Class frmCustomContent
             Next
 
             ' Re-create custom content combo and set dirty flags
-            Dim oDieAmNewItem As New valueDescriptionPair(msContentItem, sContentDisplayName)
-            cmbCustomContentItem.Items.Add(oDieAmNewItem)
+            Dim oNewContentItem As New valueDescriptionPair(msContentItem, sContentDisplayName)
+            cmbCustomContentItem.Items.Add(oNewContentItem)
             ' Cleared before selecting because msContentItem already holds the new name. A dirty
             ' form would make the combo handler rebuild the new item from the previous item's
             ' controls.
             bIsDirty = False
             ' Selecting the new item raises SelectedIndexChanged, which loads it.
-            cmbCustomContentItem.SelectedItem = oDieAmNewItem
+            cmbCustomContentItem.SelectedItem = oNewContentItem
             commonFunctions.bCloseDependantForms(enumCloseDependantForms.other)
             DirectCast(ParentForm, frmMain).bIsDirty = True
             Return True

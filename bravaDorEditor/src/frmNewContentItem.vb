@@ -43,10 +43,10 @@ Public Class frmNewContentItem
     End Sub
     Private Sub addHandlerToControls()
         Try
-            Dim thing As Object
-            For Each thing In Me.Controls
-                If thing.GetType Is GetType(Windows.Forms.TextBox) Then
-                    Dim tb As Windows.Forms.TextBox = DirectCast(thing, Windows.Forms.TextBox)
+            Dim oControl As Object
+            For Each oControl In Me.Controls
+                If oControl.GetType Is GetType(Windows.Forms.TextBox) Then
+                    Dim tb As Windows.Forms.TextBox = DirectCast(oControl, Windows.Forms.TextBox)
                     AddHandler tb.TextChanged, AddressOf eventHandler
                 End If
             Next
