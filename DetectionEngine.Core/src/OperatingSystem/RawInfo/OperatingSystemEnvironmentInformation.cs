@@ -25,8 +25,8 @@ namespace DetectionEngine.Core.OperatingSystem.RawInfo
                     // Checking for os architecture 
                     String osArchitecture =
                         Environment.GetEnvironmentVariable("PROCESSOR_ARCHITECTURE");
-                    // Checking for operating system
-                    String operatingSystem = Environment.GetEnvironmentVariable("ProgramFiles(x86)");
+                    // Checking for the 32-bit Program Files folder of 64-bit Windows
+                    String programFilesX86 = Environment.GetEnvironmentVariable("ProgramFiles(x86)");
                     _architecture = 32;
 
                     if (osArchitecture != null && osArchitecture != String.Empty &&
@@ -35,7 +35,7 @@ namespace DetectionEngine.Core.OperatingSystem.RawInfo
                         _architecture = 64;
                     }
 
-                    if (operatingSystem != null && operatingSystem != String.Empty)
+                    if (programFilesX86 != null && programFilesX86 != String.Empty)
                     {
                         _architecture = 64;
                     }
