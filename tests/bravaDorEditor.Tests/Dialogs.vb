@@ -11,6 +11,7 @@ Public Module Dialogs
     Private moOnDialog As Func(Of Form, Boolean)
     Private ReadOnly moHandled As New HashSet(Of Form)
     Private ReadOnly moSeen As New HashSet(Of Form)
+    Private ReadOnly moOpened As New Dictionary(Of Form, Date)
     Private mlstTexts As New List(Of String)
 
     Public Sub StartAnswering()
@@ -23,12 +24,22 @@ Public Module Dialogs
 
     Private Sub answerDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim bFileDialog As Boolean = oForm.GetType().DeclaringType Is GetType(CommonDialog)
             If oForm.Modal AndAlso Not moHandled.Contains(oForm) Then
+                ' Mono's file dialogs draw the thumbnails of the pictures they list on a thread of their
+                ' own, and closing one while it draws deadlocks: it is given two seconds first.
+                If bFileDialog AndAlso Not moOpened.ContainsKey(oForm) Then moOpened(oForm) = Date.Now
+                If bFileDialog AndAlso Date.Now < moOpened(oForm).AddSeconds(2) Then Continue For
+                moOpened.Remove(oForm)
                 moSeen.Add(oForm)
                 mlstTexts.Add(String.Join(" ", oForm.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance) _
                     .Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(oForm)))))
                 If moOnDialog IsNot Nothing AndAlso moOnDialog(oForm) Then
                     moHandled.Add(oForm)
+                ElseIf mvAnswer = DialogResult.OK AndAlso bFileDialog AndAlso TypeOf oForm.AcceptButton Is Button Then
+                    ' Mono's file and folder dialogs answer Cancel when closed through DialogResult, so
+                    ' their own Open or OK button is pressed.
+                    DirectCast(oForm.AcceptButton, Button).PerformClick()
                 Else
                     oForm.DialogResult = mvAnswer
                 End If
