@@ -127,7 +127,7 @@ Public Class errorHandler
                 bSaveExceptionToLogFile(oExceptionXml)
 
                 ' Also log inner exception nested in exception
-                If oException.InnerException IsNot Nothing Then
+                If oException IsNot Nothing AndAlso oException.InnerException IsNot Nothing Then
                     ' Each nested exception becomes its own entry, using its own message and the
                     ' outer severity. Recursion ends at the first exception whose InnerException
                     ' is Nothing.
@@ -226,19 +226,19 @@ Public Class errorHandler
                 If Not (oException Is Nothing) Then
 
                     ' add the assembly where the exception was generated
-                    If Not (oException.TargetSite.Module Is Nothing) Then
+                    If oException.TargetSite IsNot Nothing AndAlso Not (oException.TargetSite.Module Is Nothing) Then
                         bSetNodeValue(oExceptionXml, "/exception/object", oException.TargetSite.Module.ToString)
                     End If
 
                     ' add the source where the exception was generated
-                    If Not (oException.TargetSite.ReflectedType Is Nothing) Then
+                    If oException.TargetSite IsNot Nothing AndAlso Not (oException.TargetSite.ReflectedType Is Nothing) Then
                         bSetNodeValue(oExceptionXml, "/exception/source", oException.TargetSite.ReflectedType.ToString)
                     Else
                         bSetNodeValue(oExceptionXml, "/exception/source", oException.Source)
                     End If
 
                     ' add the method name that genned the error
-                    bSetNodeValue(oExceptionXml, "/exception/method", oException.TargetSite.Name)
+                    If oException.TargetSite IsNot Nothing Then bSetNodeValue(oExceptionXml, "/exception/method", oException.TargetSite.Name)
 
                     'add the exception stacktrace
                     bSetNodeValue(oExceptionXml, "/exception/error", oException.StackTrace)
@@ -283,6 +283,8 @@ Public Class errorHandler
 
 
         Finally
+            If xmlStreamReader IsNot Nothing Then xmlStreamReader.Dispose()
+            If xmlStream IsNot Nothing Then xmlStream.Dispose()
             oAssembly = Nothing
             xmlStream = Nothing
             xmlStreamReader = Nothing
@@ -423,6 +425,8 @@ Public Class errorHandler
 
 
         Finally
+            If xmlStreamReader IsNot Nothing Then xmlStreamReader.Dispose()
+            If xmlStream IsNot Nothing Then xmlStream.Dispose()
             oAssembly = Nothing
             xmlStream = Nothing
             xmlStreamReader = Nothing
@@ -612,6 +616,8 @@ Public Class errorHandler
             oLogFileXml = Nothing
             xExceptionRoot = Nothing
             xExceptionNode = Nothing
+            If xmlStreamReader IsNot Nothing Then xmlStreamReader.Dispose()
+            If xmlStream IsNot Nothing Then xmlStream.Dispose()
             oAssembly = Nothing
             xmlStream = Nothing
             xmlStreamReader = Nothing
@@ -717,6 +723,8 @@ Public Class errorHandler
             oLogFileXml = Nothing
             xMessageRoot = Nothing
             xMessageNode = Nothing
+            If xmlStreamReader IsNot Nothing Then xmlStreamReader.Dispose()
+            If xmlStream IsNot Nothing Then xmlStream.Dispose()
             oAssembly = Nothing
             xmlStream = Nothing
             xmlStreamReader = Nothing
