@@ -117,7 +117,9 @@ Public Class frmColours
             shLogoImage = dgColours.Rows(0).Cells(4).Value.ToString
 
             If shLogoImage <> "" Then
+                Dim oOldImage As Image = pbLogoImage.BackgroundImage
                 pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
+                If oOldImage IsNot Nothing Then oOldImage.Dispose()
             End If
             addHandlerToControls()
 
@@ -222,7 +224,9 @@ Public Class frmColours
                 shLogoImage = dgColours(4, e.RowIndex).Value.ToString
 
                 If shLogoImage <> "" Then
+                    Dim oOldImage As Image = pbLogoImage.BackgroundImage
                     pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
+                    If oOldImage IsNot Nothing Then oOldImage.Dispose()
                 End If
 
             ElseIf e.ColumnIndex = 2 Then
@@ -250,7 +254,7 @@ Public Class frmColours
         Dim iAns As Integer
         Dim shLogoImage As String = ""
 
-        iAns = MsgBox(My.Resources.ResourceManager.GetString("msgConfirmColoursRestore"), MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, gsAPPLICATION_TITLE)
+        iAns = MsgBox(My.Resources.ResourceManager.GetString("msgConfirmColoursRestore"), MsgBoxStyle.Question Or MsgBoxStyle.YesNo, gsAPPLICATION_TITLE)
 
         If iAns = DialogResult.Yes Then
             bIsDirty = True
@@ -266,7 +270,9 @@ Public Class frmColours
             shLogoImage = dgColours.Rows(0).Cells(4).Value.ToString
 
             If shLogoImage <> "" Then
+                Dim oOldImage As Image = pbLogoImage.BackgroundImage
                 pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
+                If oOldImage IsNot Nothing Then oOldImage.Dispose()
             End If
         End If
     End Sub
@@ -283,7 +289,9 @@ Public Class frmColours
             shLogoImage = dgColours(4, e.RowIndex).Value.ToString
 
             If shLogoImage <> "" Then
+                Dim oOldImage As Image = pbLogoImage.BackgroundImage
                 pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
+                If oOldImage IsNot Nothing Then oOldImage.Dispose()
             End If
         End If
 
@@ -394,6 +402,8 @@ Public Class frmColours
             ' grid cell and the settings value revert as well.
             ctrl.BackColor = currentColor
         End If
+        RemoveHandler clsColorPicker.ColorPickerChanged, AddressOf ColorChanged
+        clsColorPicker.Dispose()
     End Sub
     Private Sub ColorChanged(ByVal _rgb As Color, ByVal _MarkerColor As Color)
         Me.lblHiddenColour.BackColor = _rgb
