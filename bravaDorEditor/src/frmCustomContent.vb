@@ -18,7 +18,8 @@ Public Class frmCustomContent
     Private mbVideoChanged As Boolean = False
     ''' <summary>
     ''' While true, changing the combo selection skips the save, so the item just removed is not
-    ''' written back when the combo is repopulated. Only bSaveCustomContentItem clears it.
+    ''' written back when the combo is repopulated. It is cleared once the combo has been
+    ''' repopulated, and by bSaveCustomContentItem.
     ''' </summary>
     Private mbDeleted As Boolean = False
 
@@ -191,8 +192,7 @@ Public Class frmCustomContent
     ''' the next save copy the file.
     ''' </summary>
     Private Sub btnBrowse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        ofVideo.ShowDialog()
-        If ofVideo.FileName <> "" Then
+        If ofVideo.ShowDialog() = DialogResult.OK AndAlso ofVideo.FileName <> "" Then
             txtVideo.Text = ofVideo.FileName
             mbVideoChanged = True
         End If
@@ -215,6 +215,7 @@ Public Class frmCustomContent
             deleteCustomContentItemLanguage()
             commonFunctions.bCloseDependantForms(enumCloseDependantForms.other)
             populateCustomContentCombo()
+            mbDeleted = False
         End If
     End Sub
 
@@ -349,7 +350,7 @@ Public Class frmCustomContent
                     sDisplayName = sName
                 End If
                 ' Stop duplicate entries adding to combo box
-                If Not sDisplayNames.Contains(sName) Then
+                If Not (sDisplayNames & ",").Contains("," & sName & ",") Then
                     cmbCustomContentItem.Items.Add(New valueDescriptionPair(sName, sDisplayName))
                     sDisplayNames &= "," & sName
                 End If
