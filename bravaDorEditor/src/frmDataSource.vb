@@ -152,9 +152,8 @@ Public Class frmDataSource
     End Sub
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        OpenDataSource.ShowDialog()
-        ' The dialog result is ignored. On cancel, FileName keeps any earlier choice, so that file
-        ' is reloaded into the grid.
+        If OpenDataSource.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        ' On cancel the grid and its mappings are left as they are.
         If (OpenDataSource.FileName <> "") Then
             ' Setting Text fires TextChanged, which marks the form dirty through eventHandler.
             txtDataSource.Text = OpenDataSource.FileName
@@ -184,7 +183,7 @@ Public Class frmDataSource
         Dim sLookupName As String
         Dim oXmlNodeList As System.Xml.XmlNodeList
         Dim oXmlNode As System.Xml.XmlNode
-        Dim oReader As System.IO.StreamReader
+        Dim oReader As System.IO.StreamReader = Nothing
 
         sLookupName = ""
         iNextColumn = 0
@@ -247,6 +246,8 @@ Public Class frmDataSource
             Dim errHand As New errorHandler
             errHand.logException(ex, ex.Message, errorHandler.enumErrorSeverity.critical)
             errHand = Nothing
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
         End Try
     End Sub
 
@@ -260,7 +261,7 @@ Public Class frmDataSource
         Dim iCount As Integer = 0
         Dim bFirstItem As Boolean = True
         Dim sColumnTitle As String
-        Dim oReader As System.IO.StreamReader
+        Dim oReader As System.IO.StreamReader = Nothing
 
         Try
 
@@ -363,6 +364,8 @@ Public Class frmDataSource
             Dim errHand As New errorHandler
             errHand.logException(ex, ex.Message, errorHandler.enumErrorSeverity.critical)
             errHand = Nothing
+        Finally
+            If oReader IsNot Nothing Then oReader.Close()
         End Try
     End Function
 
