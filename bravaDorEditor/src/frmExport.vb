@@ -137,9 +137,8 @@ Public Class frmExport
             ' At least one language must be selected. The list allows several because of
             ' MultiExtended selection.
             If lstLanguagesToExport.SelectedItems.Count > 0 Then
-                fbExport.ShowDialog()
-                ' The export runs only when a folder path is set.
-                If fbExport.SelectedPath <> "" Then
+                ' The export runs only when a folder is confirmed in the dialog and its path is set.
+                If fbExport.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso fbExport.SelectedPath <> "" Then
                     Me.Cursor = Cursors.WaitCursor
 
                     If commonFunctions.bExportProject(fbExport.SelectedPath, lstLanguagesToExport) Then
