@@ -102,10 +102,9 @@ Public Class frmExportData
 
     Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
         Try
-            fbExportDataFolder.ShowDialog()
-            ' An empty path means no folder was chosen, so nothing is saved and the form stays
-            ' open.
-            If Not (fbExportDataFolder.SelectedPath = "") Then
+            ' A cancelled dialog or an empty path means no folder was chosen, so nothing is saved
+            ' and the form stays open.
+            If fbExportDataFolder.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso Not (fbExportDataFolder.SelectedPath = "") Then
                 goProductDataXML.Save(fbExportDataFolder.SelectedPath & "\productData.xml")
                 MsgBox(My.Resources.msgProductDataExportSuccessfull(), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, gsAPPLICATION_TITLE)
                 ' The form closes only after a successful save and message.
