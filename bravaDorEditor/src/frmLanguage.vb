@@ -246,7 +246,7 @@ Public Class frmLanguage
                         'get language name
                         oXmlHelper.bGetAttributeValue(oLanguageNode, "", "displayName", sLanguage, xmlHelper.enumThrowException.doNotThrowException)
                         'get text value
-                        oXmlHelper.bGetNodeValue(oLanguageNode, "externalModules/module[@name='" & msSearchValue & "']", sValue, xmlHelper.enumThrowException.doNotThrowException)
+                        oXmlHelper.bGetNodeValue(oLanguageNode, "externalModules/module[@name='" & msSearchValue & "']/displayLabel", sValue, xmlHelper.enumThrowException.doNotThrowException)
                         'add value to itemDoc
                         oXmlHelper.bSetNodeValue(oItemDoc, "row/Language", sLanguage, xmlHelper.enumThrowException.doNotThrowException)
                         oXmlHelper.bSetNodeValue(oItemDoc, "row/Text", sValue, xmlHelper.enumThrowException.doNotThrowException)
@@ -420,7 +420,7 @@ Public Class frmLanguage
                         sLanguage = oRow.Cells(0).Value.ToString
                         sNodeValue = oRow.Cells(1).Value.ToString
                         'get node in languagesXml
-                        For Each oNode In goLanguagesXML.SelectSingleNode("languages/language[@displayName='" & sLanguage & "']/externalModules/module[@name='" & msSearchValue & "']/displayLabel")
+                        For Each oNode In goLanguagesXML.SelectNodes("languages/language[@displayName='" & sLanguage & "']/externalModules/module[@name='" & msSearchValue & "']/displayLabel")
                             'set value of message (string)
                             oXmlHelper.bSetNodeValue(oNode, "", sNodeValue, xmlHelper.enumThrowException.doNotThrowException)
                         Next
