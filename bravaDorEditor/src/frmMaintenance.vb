@@ -121,9 +121,8 @@ Public Class frmMaintenance
 
     Private Sub btnUploadData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUploadData.Click
         Try
-            OpenDataSource.ShowDialog()
             ' An empty name means no file was chosen.
-            If OpenDataSource.FileName <> "" Then
+            If OpenDataSource.ShowDialog() = DialogResult.OK AndAlso OpenDataSource.FileName <> "" Then
                 ' Overwrites the live product data file; the dialog filter only offers files named
                 ' productData.xml.
                 System.IO.File.Copy(OpenDataSource.FileName, gsLivePath & "Assets\xml\productData.xml", True)
@@ -143,8 +142,7 @@ Public Class frmMaintenance
         Dim sProfilePath As String = ""
         Try
 
-            fbDetectionEngineFolder.ShowDialog()
-            If fbDetectionEngineFolder.SelectedPath <> "" Then
+            If fbDetectionEngineFolder.ShowDialog() = DialogResult.OK AndAlso fbDetectionEngineFolder.SelectedPath <> "" Then
                 If File.Exists(fbDetectionEngineFolder.SelectedPath & "\DetectionEngine.exe") Then
                     ' The whole selected folder goes into the live assets first, so the executable
                     ' started below is that copy, not the one picked.
@@ -162,7 +160,7 @@ Public Class frmMaintenance
                     Dim oFileVersion As FileVersionInfo = FileVersionInfo.GetVersionInfo(gsLivePath & "Assets\HardwareDetectionEngine\DetectionEngine.exe")
                     sProfilePath = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
 
-                    psiStartInfo.Arguments = sProfilePath & "\Intel\HardwareDetectionEngine\" & oFileVersion.FileVersion & "\profileData.dat"
+                    psiStartInfo.Arguments = """" & sProfilePath & "\Intel\HardwareDetectionEngine\" & oFileVersion.FileVersion & "\profileData.dat"""
                     System.Diagnostics.Process.Start(psiStartInfo)
 
                 Else

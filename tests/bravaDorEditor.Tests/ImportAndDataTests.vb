@@ -67,7 +67,11 @@ Public Class ImportAndDataTests
         oForm.Show()
         oForm.OpenDataSource.FileName = sUpload
         lstAnswer(DialogResult.OK, Sub() oForm.btnUploadData.PerformClick())
-        Assert.Contains("<SKU>C3</SKU>", File.ReadAllText(Path.Combine(gsLivePath.TrimEnd("\"c), "Assets", "Xml", "productData.xml")))
+        Dim sLive As String = Path.Combine(gsLivePath.TrimEnd("\"c), "Assets", "Xml", "productData.xml")
+        Assert.Contains("<SKU>C3</SKU>", File.ReadAllText(sLive))
+        File.WriteAllText(sUpload, "<productData />")
+        lstAnswer(DialogResult.Cancel, Sub() oForm.btnUploadData.PerformClick())
+        Assert.Contains("<SKU>C3</SKU>", File.ReadAllText(sLive))
         oForm.Close()
     End Sub
 
