@@ -24,8 +24,7 @@ Public Class frmNewContentItem
     Private Sub eventHandler(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If sender.GetType Is GetType(Windows.Forms.TextBox) Then
-                Dim tb As Windows.Forms.TextBox = DirectCast(sender, Windows.Forms.TextBox)
-                If tb.Name = "txtContentItemName" AndAlso tb.Text <> "" Then
+                If txtContentItemName.Text <> "" Then
                     mbIsDirty = True
                 Else
                     mbIsDirty = False
