@@ -259,8 +259,9 @@ Public Class frmNewCustomText
             'check for the 2 hour digits
             sTempString = sTime.Substring(0, 2)
             sTempString = sTempString.Trim
-            ' The hour part is only checked for being two characters after trimming.
-            If sTempString.Length <> 2 Then
+            ' The hour part must be two digits from 00 to 23, followed by a ":" separator.
+            If sTempString.Length <> 2 OrElse Not Char.IsDigit(sTempString(0)) OrElse Not Char.IsDigit(sTempString(1)) _
+                    OrElse CInt(sTempString) > 23 OrElse sTime.Substring(2, 1) <> ":" Then
                 Return False
             End If
 
@@ -379,13 +380,13 @@ Public Class frmNewCustomText
                         ' A new message is built in a separate template document and filled in
                         ' there, then imported into the languages document below.
                         xml.LoadXml("<message id='' startTime='' endTime='' position=''></message>")
-                        ' The id comes from the clock as "yyyyMMddhhmmss", so hh is a 12-hour
+                        ' The id comes from the clock as "yyyyMMddHHmmss", so HH is a 24-hour
                         ' value. It is generated again for each language, so languages handled in
                         ' different seconds get different ids.
                         xnNewLanguageNode = xml.SelectSingleNode("message")
 
                         'Add the new attributes
-                        oXmlHelper.bSetAttributeValue(xml, "message", "id", Date.Now.ToString("yyyyMMddhhmmss"), xmlHelper.enumThrowException.doNotThrowException, False)
+                        oXmlHelper.bSetAttributeValue(xml, "message", "id", Date.Now.ToString("yyyyMMddHHmmss"), xmlHelper.enumThrowException.doNotThrowException, False)
                         oXmlHelper.bSetAttributeValue(xml, "message", "startTime", txtStartTime.Text, xmlHelper.enumThrowException.doNotThrowException, False)
                         oXmlHelper.bSetAttributeValue(xml, "message", "endTime", txtEndTime.Text, xmlHelper.enumThrowException.doNotThrowException, False)
                         ' This throws if no position is selected. Load sets index 0, so the combo
