@@ -53,7 +53,7 @@ Public Class frmNewExternalModule
 
                 ' Any other text box, or empty text, resets the flag to False, so the flag
                 ' reflects only the latest change.
-                If textBoxField.Name = "txtProjectName" And Not textBoxField.Text = "" Then
+                If (textBoxField Is Me.txtExternalModuleName Or textBoxField Is Me.txtExternalModuleDisplayName) And Not textBoxField.Text = "" Then
                     Me.mbIsDirty = True
                 Else
                     Me.mbIsDirty = False
