@@ -141,8 +141,8 @@ Public Class frmNewProject
         Try
             ' The flag stands in for a non-blank name check.
             If bIsDirty Then
-                ' The dialog result is not checked. Only an empty SelectedPath stops the save.
-                fbSave.ShowDialog()
+                ' A cancelled dialog stops the save, as does an empty SelectedPath.
+                If fbSave.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
                 If fbSave.SelectedPath <> "" Then
                     ' For example, C:\Work and Demo give C:\Work\Demo. An existing folder of that
                     ' name blocks creation.
