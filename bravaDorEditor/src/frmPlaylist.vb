@@ -218,6 +218,7 @@ Public Class frmPlaylist
         ' XPath lookup in this form.
         msPlaylist = cbo.Text
         loadPlaylist()
+        Me.bIsDirty = bIsDirty
     End Sub
 
     ''' -----------------------------------------------------------------------------
@@ -520,14 +521,17 @@ Public Class frmPlaylist
     ''' </remarks>
     ''' -----------------------------------------------------------------------------
     Private Sub btnRestore_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRestore.Click
-        Dim dlgResult As Integer = MsgBox(My.Resources.ResourceManager.GetString("msgConfirmPlaylistRestore"), MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, gsAPPLICATION_TITLE)
+        Dim dlgResult As Integer = MsgBox(My.Resources.ResourceManager.GetString("msgConfirmPlaylistRestore"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, gsAPPLICATION_TITLE)
         ' Restore replaces the whole playlist element, including locked and custom items, then
         ' both lists are rebuilt from the XML.
         If (dlgResult = MsgBoxResult.Yes) Then
             ' User has requested we restore the playlist to default
-            bRestorePlaylistToDefault()
-            ' Reload the playlist XML into the listboxes
-            loadPlaylist()
+            If bRestorePlaylistToDefault() Then
+                ' Reload the playlist XML into the listboxes
+                loadPlaylist()
+            Else
+                MsgBox(My.Resources.ResourceManager.GetString("msgUnableToFindBackupPlaylistXml"), MsgBoxStyle.Critical, gsAPPLICATION_TITLE)
+            End If
         End If
     End Sub
 
