@@ -129,6 +129,13 @@ Public Class frmPrice
         End If
 
     End Sub
+    Private Sub frmPrice_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        'release the example image and its file
+        If Me.pbPriceImage.BackgroundImage IsNot Nothing Then
+            Me.pbPriceImage.BackgroundImage.Dispose()
+            Me.pbPriceImage.BackgroundImage = Nothing
+        End If
+    End Sub
     Private Sub populateForm()
 
         Dim oXMLHelper As New xmlHelper
