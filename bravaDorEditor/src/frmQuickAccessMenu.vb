@@ -182,8 +182,8 @@ Public Class frmQuickAccessMenu
                     Me.lstAvailable.Items.Remove(oNewItem)
 
                     oXmlHelper.bSetAttributeValue(oXmlDoc, "item", "name", sValue, xmlHelper.enumThrowException.doNotThrowException, False)
-                    ' A newly added item always starts unlocked in the XML.
-                    oXmlHelper.bSetAttributeValue(oXmlDoc, "item", "locked", "false", xmlHelper.enumThrowException.doNotThrowException, False)
+                    ' A newly added item keeps in the XML the locked state its entry shows.
+                    oXmlHelper.bSetAttributeValue(oXmlDoc, "item", "locked", If(sDescription.Contains(msLOCKED_TAG), "true", "false"), xmlHelper.enumThrowException.doNotThrowException, False)
                     ' The type is read back from the display prefix built in populateForm.
                     ' Anything that is neither a playlist nor an external module is stored as
                     ' custom content.
@@ -435,7 +435,7 @@ Public Class frmQuickAccessMenu
     Private Sub btnRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestore.Click
         Dim iResponse As Integer
 
-        iResponse = MsgBox(My.Resources.ResourceManager.GetString("msgConfirmQuickAccessMenuRestore"), MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, globalVars.gsAPPLICATION_TITLE)
+        iResponse = MsgBox(My.Resources.ResourceManager.GetString("msgConfirmQuickAccessMenuRestore"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question, globalVars.gsAPPLICATION_TITLE)
         If iResponse = MsgBoxResult.Yes Then
             ' The result is ignored; populateForm rebuilds both lists from whatever the settings
             ' now hold.
@@ -467,7 +467,11 @@ Public Class frmQuickAccessMenu
         Try
             ' The image is loaded first. If the file is missing, FromFile throws and neither list
             ' is refreshed; the exception is only logged.
+            Dim oOldImage As System.Drawing.Image = Me.pbQuickAccessImage.BackgroundImage
             Me.pbQuickAccessImage.BackgroundImage = System.Drawing.Image.FromFile(globalVars.gsEditorAssetsDir & "QuickAccessExample.jpg")
+            If Not oOldImage Is Nothing Then
+                oOldImage.Dispose()
+            End If
             'Populate the available list
             Me.lstAvailable.Items.Clear()
 
@@ -544,11 +548,10 @@ Public Class frmQuickAccessMenu
                         Else
                             oXmlNode3 = globalVars.goSettingsXML.SelectSingleNode("settings/quickAccessMenu/secondGeneration/item[@name='" & sName & "'][@type='external']")
                         End If
-                        ' sHandledItems is a comma-joined string and Contains is a substring test.
-                        ' Once ",scanner2" is recorded, a later module named "scanner" is also
-                        ' skipped. The check stops a module listed under several platforms from
-                        ' appearing twice.
-                        If oXmlNode3 Is Nothing AndAlso sHandledItems.Contains(sName) = False Then
+                        ' sHandledItems is a comma-joined string, so each name is matched together
+                        ' with its delimiters. The check stops a module listed under several
+                        ' platforms from appearing twice.
+                        If oXmlNode3 Is Nothing AndAlso (sHandledItems & ",").Contains("," & sName & ",") = False Then
                             Call commonFunctions.bGetExternalModuleDisplayName(sName, sDescription)
                             If sDescription = "" Then
                                 sDescription = sName
@@ -569,6 +572,7 @@ Public Class frmQuickAccessMenu
                 oXmlNodeList = globalVars.goSettingsXML.SelectNodes("settings/quickAccessMenu/secondGeneration/item")
             End If
             For Each oXmlNode In oXmlNodeList
+                sDescription = ""
                 oXmlHelper.bGetAttributeValue(oXmlNode, "", "name", sNewItem, xmlHelper.enumThrowException.doNotThrowException)
                 If sNewItem <> "" Then
                     oXmlHelper.bGetAttributeValue(oXmlNode, "", "type", sType, xmlHelper.enumThrowException.doNotThrowException)
@@ -672,7 +676,11 @@ Public Class frmQuickAccessMenu
                     Else
                         oXmlNodeList = globalVars.goSettingsXML.SelectNodes("settings/quickAccessMenu/secondGeneration/item[@type='customContent']")
                     End If
+                    Dim oNodesToCheck As New List(Of XmlNode)
                     For Each oXmlNode2 In oXmlNodeList
+                        oNodesToCheck.Add(oXmlNode2)
+                    Next
+                    For Each oXmlNode2 In oNodesToCheck
                         oXmlHelper.bGetAttributeValue(oXmlNode2, "", "name", sName, xmlHelper.enumThrowException.doNotThrowException)
                         ' A restored custom content item is kept only if some playlist in
                         ' goPlayListXML has a custom content item of that name.
