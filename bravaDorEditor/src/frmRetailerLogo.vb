@@ -145,8 +145,7 @@ Public Class frmRetailerLogo
     Private Sub btnBrows_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrows.Click
         Dim lMsgBox As MsgBoxResult
 
-        ofLogoImage.ShowDialog()
-        If ofLogoImage.FileName <> "" Then
+        If ofLogoImage.ShowDialog() = DialogResult.OK AndAlso ofLogoImage.FileName <> "" Then
             ' The filter can be bypassed by typing a name, so the extension is checked again here.
             If ofLogoImage.FileName.EndsWith(".jpg", StringComparison.OrdinalIgnoreCase) Or ofLogoImage.FileName.EndsWith(".bmp", StringComparison.OrdinalIgnoreCase) Or ofLogoImage.FileName.EndsWith(".png", StringComparison.OrdinalIgnoreCase) Then
                 txtRetailerLogo.Text = ofLogoImage.FileName
@@ -171,6 +170,7 @@ Public Class frmRetailerLogo
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
         ' Clearing raises TextChanged, so the empty name is saved as the logo setting.
         txtRetailerLogo.Text = ""
+        mbImageChanged = False
     End Sub
     ''' <summary>
     ''' Populate the form with the Retailer logo options
@@ -245,8 +245,8 @@ Public Class frmRetailerLogo
             ' folder.
             objXML.bSetNodeValue(goSettingsXML, "settings/storeLogo", Path.GetFileName(txtRetailerLogo.Text), xmlHelper.enumThrowException.doNotThrowException)
             'Save the html colour format of the colour picker back to the xml file
-            sValue = Convert.ToString(lblPickColor1.BackColor.Name)
-            ' Color.Name gives the ARGB value as lowercase hex for an unnamed colour, so an opaque
+            sValue = lblPickColor1.BackColor.ToArgb().ToString("x8")
+            ' ToArgb formatted as "x8" gives the ARGB value as lowercase hex for any colour, so an opaque
             ' colour 0xFF336699 becomes "ff336699". Only a leading "ff" is stripped, giving
             ' "336699", the RRGGBB form that populateRetailerLogo reads back with FromHtml("#" &
             ' value).
@@ -301,6 +301,7 @@ Public Class frmRetailerLogo
         Else
             ctrl.BackColor = colTemp
         End If
+        pcTemp.Dispose()
 
     End Sub
 

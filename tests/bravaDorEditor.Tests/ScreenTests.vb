@@ -43,6 +43,8 @@ Public Class ScreenTests
         Dim sImage As String = Path.Combine(sNewProjectFolder(), "shop.png")
         File.WriteAllBytes(sImage, {137, 80, 78, 71})
         Dim oForm As frmRetailerLogo = oOpen(New frmRetailerLogo)
+        oForm.bSaveRetailerLogo()
+        Assert.Equal("ffffff", goSettingsXML.SelectSingleNode("settings/storeLogoBaseColour").InnerText)
         oForm.ofLogoImage.FileName = sImage
         lstAnswer(DialogResult.OK, Sub() oForm.btnBrows.PerformClick())
         oForm.chkstoreLogoOnBar.Checked = True
