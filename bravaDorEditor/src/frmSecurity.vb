@@ -6,6 +6,7 @@ Public Class frmSecurity
 
 #Region "variables"
     Dim mbIsDirty As Boolean = False
+    Dim mbSaveSucceeded As Boolean = False
 #End Region
 
 #Region "Properties"
@@ -86,6 +87,10 @@ Public Class frmSecurity
     Private Sub frmSecurity_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If mbIsDirty Then
             bSaveSecurity()
+            If Not mbSaveSucceeded Then
+                e.Cancel = True
+                Exit Sub
+            End If
             mbIsDirty = False
             CType(Me.ParentForm, frmMain).bIsDirty = True
         End If
@@ -179,6 +184,7 @@ Public Class frmSecurity
         Dim sPwRetailerHQ As String = ""
         Dim sPwStore As String = ""
 
+        mbSaveSucceeded = False
         Try
 
             oXMLHelper.bGetNodeValue(goProjectParametersXML, "parameters/parameter[name='password']/values/value[name='admin']/password", sPWAdmin, xmlHelper.enumThrowException.doNotThrowException)
@@ -242,6 +248,7 @@ Public Class frmSecurity
                     oXMLHelper.bSetNodeValue(goProjectParametersXML, "parameters/parameter[name='password']/values/value[name='store']/password", txtPasswordCurrentTier.Text, xmlHelper.enumThrowException.doNotThrowException)
                     oXMLHelper.bSetNodeValue(goSettingsXML, "settings/passwords/bravador", txtBravadorPassword.Text, xmlHelper.enumThrowException.doNotThrowException)
             End Select
+            mbSaveSucceeded = True
 
         Catch ex As brinovelException
             Dim eHandler As New errorHandler

@@ -144,6 +144,13 @@ Public Class ScreenTests
         oForm.txtPassword.Text = "tier1"
         Assert.Single(lstAnswer(DialogResult.OK, Sub() oForm.bSaveSecurity()))
         Assert.Equal("tier2", sPassword("retailerHQ"))
+
+        oForm.txtPassword.Text = "tier1"
+        oForm.txtBravadorPassword.Text = "kiosk"
+        lstAnswer(DialogResult.OK, Sub() oForm.Close())
+        Assert.False(oForm.IsDisposed)
+        oForm.Close()
+        Assert.Equal("kiosk", goSettingsXML.SelectSingleNode("settings/passwords/bravador").InnerText)
     End Sub
 
     <Fact>
