@@ -480,6 +480,10 @@ Public Class xmlHelper
             oExceptionHandler = Nothing
             Return False
         Finally
+            If (oStreamReader IsNot Nothing) Then oStreamReader.Dispose()
+            If (oMemoryStream IsNot Nothing) Then oMemoryStream.Dispose()
+            If (oReader IsNot Nothing) Then oReader.Dispose()
+            If (oStream IsNot Nothing) Then oStream.Dispose()
             oXsl = Nothing
             oXslArgumentList = Nothing
             oMemoryStream = Nothing
