@@ -174,9 +174,8 @@ Public Class frmExternalModule
         'Set the selected path to the text box
         fbExternalModuleFolder.SelectedPath = txtExternalModuleFolder.Text
         'Open the folder browser
-        fbExternalModuleFolder.ShowDialog()
         'Set the text box to the selected directory
-        If fbExternalModuleFolder.SelectedPath <> "" Then
+        If fbExternalModuleFolder.ShowDialog() = DialogResult.OK AndAlso fbExternalModuleFolder.SelectedPath <> "" Then
             mbFolderChanged = True
             txtExternalModuleFolder.Text = fbExternalModuleFolder.SelectedPath
             ' A path from the folder dialog is absolute, so it is used as it stands rather than
