@@ -117,9 +117,7 @@ Public Class frmColours
             shLogoImage = dgColours.Rows(0).Cells(4).Value.ToString
 
             If shLogoImage <> "" Then
-                Dim oOldImage As Image = pbLogoImage.BackgroundImage
-                pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
-                If oOldImage IsNot Nothing Then oOldImage.Dispose()
+                showLogoImage(shLogoImage)
             End If
             addHandlerToControls()
 
@@ -224,9 +222,7 @@ Public Class frmColours
                 shLogoImage = dgColours(4, e.RowIndex).Value.ToString
 
                 If shLogoImage <> "" Then
-                    Dim oOldImage As Image = pbLogoImage.BackgroundImage
-                    pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
-                    If oOldImage IsNot Nothing Then oOldImage.Dispose()
+                    showLogoImage(shLogoImage)
                 End If
 
             ElseIf e.ColumnIndex = 2 Then
@@ -270,9 +266,7 @@ Public Class frmColours
             shLogoImage = dgColours.Rows(0).Cells(4).Value.ToString
 
             If shLogoImage <> "" Then
-                Dim oOldImage As Image = pbLogoImage.BackgroundImage
-                pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
-                If oOldImage IsNot Nothing Then oOldImage.Dispose()
+                showLogoImage(shLogoImage)
             End If
         End If
     End Sub
@@ -289,9 +283,7 @@ Public Class frmColours
             shLogoImage = dgColours(4, e.RowIndex).Value.ToString
 
             If shLogoImage <> "" Then
-                Dim oOldImage As Image = pbLogoImage.BackgroundImage
-                pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
-                If oOldImage IsNot Nothing Then oOldImage.Dispose()
+                showLogoImage(shLogoImage)
             End If
         End If
 
@@ -404,6 +396,14 @@ Public Class frmColours
         End If
         RemoveHandler clsColorPicker.ColorPickerChanged, AddressOf ColorChanged
         clsColorPicker.Dispose()
+    End Sub
+    ''' <summary>
+    ''' Shows the example picture of a colour row and releases the picture shown before it.
+    ''' </summary>
+    Private Sub showLogoImage(ByVal shLogoImage As String)
+        Dim oOldImage As Image = pbLogoImage.BackgroundImage
+        pbLogoImage.BackgroundImage = Image.FromFile(globalVars.gsEditorAssetsDir & shLogoImage)
+        If oOldImage IsNot Nothing Then oOldImage.Dispose()
     End Sub
     Private Sub ColorChanged(ByVal _rgb As Color, ByVal _MarkerColor As Color)
         Me.lblHiddenColour.BackColor = _rgb
