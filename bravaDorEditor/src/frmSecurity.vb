@@ -6,7 +6,6 @@ Public Class frmSecurity
 
 #Region "variables"
     Dim mbIsDirty As Boolean = False
-    Dim mbSaveSucceeded As Boolean = False
 #End Region
 
 #Region "Properties"
@@ -86,8 +85,7 @@ Public Class frmSecurity
 #Region "events"
     Private Sub frmSecurity_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If mbIsDirty Then
-            bSaveSecurity()
-            If Not mbSaveSucceeded Then
+            If Not bSaveSecurity() Then
                 e.Cancel = True
                 Exit Sub
             End If
@@ -177,14 +175,14 @@ Public Class frmSecurity
         End Try
     End Sub
 
-    Sub bSaveSecurity()
+    Function bSaveSecurity() As Boolean
         Dim oXMLHelper As New xmlHelper
         Dim sPWAdmin As String = ""
         Dim sPWIntel As String = ""
         Dim sPwRetailerHQ As String = ""
         Dim sPwStore As String = ""
 
-        mbSaveSucceeded = False
+        bSaveSecurity = False
         Try
 
             oXMLHelper.bGetNodeValue(goProjectParametersXML, "parameters/parameter[name='password']/values/value[name='admin']/password", sPWAdmin, xmlHelper.enumThrowException.doNotThrowException)
@@ -200,7 +198,7 @@ Public Class frmSecurity
                         'reset value and return user behind
                         txtPassword.Text = sPwRetailerHQ
                         txtPassword.Focus()
-                        Exit Sub
+                        Exit Function
                     End If
 
                     If txtPasswordCurrentTier.Text = sPwRetailerHQ Or txtPasswordCurrentTier.Text = sPwStore Or txtPasswordCurrentTier.Text = sPWAdmin Or txtPasswordCurrentTier.Text = txtPassword.Text Then
@@ -208,7 +206,7 @@ Public Class frmSecurity
                         'reset value and return user behind
                         txtPasswordCurrentTier.Text = sPWIntel
                         txtPasswordCurrentTier.Focus()
-                        Exit Sub
+                        Exit Function
                     End If
 
                     oXMLHelper.bSetNodeValue(goProjectParametersXML, "parameters/parameter[name='password']/values/value[name='intel']/password", txtPasswordCurrentTier.Text, xmlHelper.enumThrowException.doNotThrowException)
@@ -221,7 +219,7 @@ Public Class frmSecurity
                         'reset value and return user behind
                         txtPassword.Text = sPwStore
                         txtPassword.Focus()
-                        Exit Sub
+                        Exit Function
                     End If
 
                     If txtPasswordCurrentTier.Text = sPWIntel Or txtPasswordCurrentTier.Text = sPwStore Or txtPasswordCurrentTier.Text = sPWAdmin Or txtPasswordCurrentTier.Text = txtPassword.Text Then
@@ -229,7 +227,7 @@ Public Class frmSecurity
                         'reset value and return user behind
                         txtPasswordCurrentTier.Text = sPwRetailerHQ
                         txtPasswordCurrentTier.Focus()
-                        Exit Sub
+                        Exit Function
                     End If
 
                     oXMLHelper.bSetNodeValue(goProjectParametersXML, "parameters/parameter[name='password']/values/value[name='retailerHQ']/password", txtPasswordCurrentTier.Text, xmlHelper.enumThrowException.doNotThrowException)
@@ -242,13 +240,13 @@ Public Class frmSecurity
                         'reset value and return user behind
                         txtPasswordCurrentTier.Text = sPwStore
                         txtPasswordCurrentTier.Focus()
-                        Exit Sub
+                        Exit Function
                     End If
 
                     oXMLHelper.bSetNodeValue(goProjectParametersXML, "parameters/parameter[name='password']/values/value[name='store']/password", txtPasswordCurrentTier.Text, xmlHelper.enumThrowException.doNotThrowException)
                     oXMLHelper.bSetNodeValue(goSettingsXML, "settings/passwords/bravador", txtBravadorPassword.Text, xmlHelper.enumThrowException.doNotThrowException)
             End Select
-            mbSaveSucceeded = True
+            bSaveSecurity = True
 
         Catch ex As brinovelException
             Dim eHandler As New errorHandler
@@ -257,7 +255,7 @@ Public Class frmSecurity
             Dim eHandler As New errorHandler
             eHandler.logException(ex, ex.Message, errorHandler.enumErrorSeverity.critical)
         End Try
-    End Sub
+    End Function
 
 #End Region
 
