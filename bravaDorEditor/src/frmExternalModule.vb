@@ -359,17 +359,20 @@ Public Class frmExternalModule
             oXmlHelper.bSetAttributeValue(oXmlDoc, "module", "name", msExternalModule, xmlHelper.enumThrowException.doNotThrowException, False)
             'Update any files to the new folder
             If mbFolderChanged Then
-                'Delete the previous directory if it exists
-                If System.IO.Directory.Exists(gsExternalModuleDir & msExternalModule) Then
-                    ' The old copy is deleted recursively before the chosen folder is copied in.
-                    ' The text box is then pointed at the managed copy, so a later save without
-                    ' browsing does not copy again.
-                    System.IO.Directory.Delete(gsExternalModuleDir & msExternalModule, True)
+                ' A chosen folder that is the managed copy itself is already in place, and is kept.
+                If String.Compare(System.IO.Path.GetFullPath(txtExternalModuleFolder.Text), System.IO.Path.GetFullPath(gsExternalModuleDir & msExternalModule), True) <> 0 Then
+                    'Delete the previous directory if it exists
+                    If System.IO.Directory.Exists(gsExternalModuleDir & msExternalModule) Then
+                        ' The old copy is deleted recursively before the chosen folder is copied in.
+                        ' The text box is then pointed at the managed copy, so a later save without
+                        ' browsing does not copy again.
+                        System.IO.Directory.Delete(gsExternalModuleDir & msExternalModule, True)
+                    End If
+                    'Create a new directory for this module
+                    System.IO.Directory.CreateDirectory(gsExternalModuleDir & msExternalModule)
+                    'Copy the program's contents to this new folder
+                    Call bCopyDirectory(txtExternalModuleFolder.Text, gsExternalModuleDir & msExternalModule, True)
                 End If
-                'Create a new directory for this module
-                System.IO.Directory.CreateDirectory(gsExternalModuleDir & msExternalModule)
-                'Copy the program's contents to this new folder
-                Call bCopyDirectory(txtExternalModuleFolder.Text, gsExternalModuleDir & msExternalModule, True)
                 'Set the new path
                 txtExternalModuleFolder.Text = gsExternalModuleDir & msExternalModule
                 'Reset the folder changed

@@ -130,6 +130,10 @@ Public Class EditingScreenTests
         oForm.bSaveExternalModule()
         Assert.Equal("/demo", goSettingsXML.SelectSingleNode("settings/externalModules/platforms/*/module[@name='beta']/arguments").InnerText)
         Assert.True(File.Exists(gsExternalModuleDir & "beta\tool.exe"))
+        lstAnswer(DialogResult.OK, Sub() oForm.btnBrowse.PerformClick())
+        Assert.Equal(gsExternalModuleDir & "beta", oForm.txtExternalModuleFolder.Text)
+        oForm.bSaveExternalModule()
+        Assert.True(File.Exists(gsExternalModuleDir & "beta\tool.exe"))
 
         For Each sGeneration As String In {"firstGeneration", "secondGeneration"}
             goSettingsXML.SelectSingleNode("settings/quickAccessMenu/" & sGeneration).InnerXml &= "<item name='beta' type='external' locked='false' />"
