@@ -1509,8 +1509,8 @@ Module commonFunctions
             bImportExternalModule_bravaDor_V1(oImportSettingsDoc, oImportLanguagesXML, sProjectDirectory)
 
             'Data entry
-            If IO.File.Exists(sProjectDirectory & "\xml\productData.xml") Then
-                IO.File.Copy(sProjectDirectory & "\xml\productData.xml", gsProjectDir & "\Xml\productData.xml", True)
+            If IO.File.Exists(sProjectDirectory & "\Content\Assets\xml\productData.xml") Then
+                IO.File.Copy(sProjectDirectory & "\Content\Assets\xml\productData.xml", gsProjectDir & "\Xml\productData.xml", True)
                 goProductDataXML.Load(gsProjectDir & "\Xml\productData.xml")
             End If
 

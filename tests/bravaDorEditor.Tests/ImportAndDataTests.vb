@@ -15,8 +15,7 @@ Public Class ImportAndDataTests
         File.WriteAllText(Path.Combine(sXml, "playlist.xml"), "<playlist><playlist name='standard'/></playlist>")
         File.WriteAllText(Path.Combine(sXml, "language", "en-us.xml"), "<language locale='en-us'><price><price/><additional>Incl. VAT</additional><rollover/><disclaimer/></price><customContent/><externalModules/>" &
                           "<customBiosItems><item><name>Warranty</name><displayLabel>Warranty</displayLabel><explanation/></item></customBiosItems></language>")
-        Directory.CreateDirectory(Path.Combine(sFolder, "xml"))
-        File.WriteAllText(Path.Combine(sFolder, "xml", "productData.xml"), "<productData><product><SKU>V1</SKU></product></productData>")
+        File.WriteAllText(Path.Combine(sXml, "productData.xml"), "<productData><product><SKU>V1</SKU></product></productData>")
         Return sFolder
     End Function
 
