@@ -1023,9 +1023,10 @@ Module commonFunctions
         Try
 
             Dim oProjectXml As New Xml.XmlDocument
-            oProjectXml.Load(gsLivePath & "projects.xml")
 
-            If oProjectXml Is Nothing Then
+            If IO.File.Exists(gsLivePath & "projects.xml") Then
+                oProjectXml.Load(gsLivePath & "projects.xml")
+            Else
                 oProjectXml.LoadXml("<projects></projects>")
                 Try
                     oProjectXml.Save(gsLivePath & "projects.xml")
@@ -1040,7 +1041,7 @@ Module commonFunctions
 
             With New xmlHelper
 
-                .bXSLTransform(oProjectXml, Nothing, "xsl_projectList.xsl", sProjectOutputHtml)
+                bGetProjectList = .bXSLTransform(oProjectXml, Nothing, "xsl_projectList.xsl", sProjectOutputHtml)
 
             End With
 

@@ -20,7 +20,11 @@ Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Me.Text = gsAPPLICATION_TITLE
-            goProjectXML.Load(gsLivePath & "projects.xml")
+            If IO.File.Exists(gsLivePath & "projects.xml") Then
+                goProjectXML.Load(gsLivePath & "projects.xml")
+            Else
+                goProjectXML.LoadXml("<projects></projects>")
+            End If
             bLoadParametersXml(goParametersXML, gsLivePath, "bravaDorEditorParameters.txt", False)
             showChildForm(New frmWelcome)
         Catch ex As Exception

@@ -19,6 +19,21 @@ Public Class StartTests
         Finally
             oMain.Dispose()
         End Try
+
+        Dim sProjects As String = gsLivePath & "projects.xml"
+        File.Move(sProjects, sProjects & ".kept")
+        oMain = New frmMain
+        Try
+            oMain.Show()
+            Application.DoEvents()
+            Assert.IsType(Of frmWelcome)(Assert.Single(oMain.MdiChildren))
+            Assert.Equal("projects", goProjectXML.DocumentElement.Name)
+            Assert.True(File.Exists(sProjects))
+        Finally
+            oMain.Dispose()
+            File.Delete(sProjects)
+            File.Move(sProjects & ".kept", sProjects)
+        End Try
     End Sub
 
     <Fact>
