@@ -8,8 +8,8 @@ Public Class frmExternalModule
     Private mbFolderChanged As Boolean = False
     ''' <summary>
     ''' Starts True so the selection made while the form first fills the combo never saves;
-    ''' loadExternalModule clears it, and deleteExternalModule sets it again so the next selection
-    ''' change does not re-save a module that was just removed.
+    ''' loadExternalModule and bSaveExternalModule clear it, and deleteExternalModule sets it again
+    ''' so the next selection change does not re-save a module that was just removed.
     ''' </summary>
     Private mbDeletedModule As Boolean = True
 #End Region
@@ -419,6 +419,8 @@ Public Class frmExternalModule
             'NEW_BRAVADOR-217
             'We no longer add external modules to languages.xml here
             'The add external module function deals with this
+            'The module is back in settings.xml
+            mbDeletedModule = False
         Catch ex As brinovelException
             Dim oError As New errorHandler
             oError.logException(ex, ex.Message, ex.MessageParameters, ex.Severity)

@@ -144,6 +144,7 @@ Public Class EditingScreenTests
         Assert.Null(goLanguagesXML.SelectSingleNode("languages/language/externalModules/module[@name='beta']"))
         Assert.NotNull(goLanguagesXML.SelectSingleNode("languages/language/externalModules/module[@name='alpha']"))
 
+        lstAnswer(DialogResult.Cancel, Sub() oForm.btnAddNew.PerformClick())
         oForm.txtCommandLineArgs.Text = "/closing"
         oForm.Close()
         Assert.Equal("/closing", goSettingsXML.SelectSingleNode("settings/externalModules/platforms/*/module[@name='alpha']/arguments").InnerText)
