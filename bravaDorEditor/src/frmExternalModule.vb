@@ -151,7 +151,7 @@ Public Class frmExternalModule
     End Sub
     Private Sub btnAddNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddNew.Click
         'Save any existing module
-        bSaveExternalModule()
+        If Not mbDeletedModule Then bSaveExternalModule()
         'Clean up all child forms
         Call bCloseDependantForms(enumCloseDependantForms.other)
         'Load the add new form

@@ -148,6 +148,11 @@ Public Class EditingScreenTests
         oForm.txtCommandLineArgs.Text = "/closing"
         oForm.Close()
         Assert.Equal("/closing", goSettingsXML.SelectSingleNode("settings/externalModules/platforms/*/module[@name='alpha']/arguments").InnerText)
+
+        oForm = oOpen(New frmExternalModule)
+        lstAnswer(DialogResult.Yes, Sub() oForm.btnDelete.PerformClick())
+        lstAnswer(DialogResult.Cancel, Sub() oForm.btnAddNew.PerformClick())
+        Assert.Null(goSettingsXML.SelectSingleNode("settings/externalModules/platforms/*/module"))
     End Sub
 
     <Fact>
