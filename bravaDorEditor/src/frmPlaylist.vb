@@ -596,6 +596,11 @@ Public Class frmPlaylist
                         'Use the value and not the description
                         sDisplayName = sNameValue
                     End If
+                    ' Set the display name for locked content
+                    oXmlHelper.bGetAttributeValue(oNode, "", "status", sTypeValue, xmlHelper.enumThrowException.doNotThrowException)
+                    If (sTypeValue = "locked") Then
+                        sDisplayName = sDisplayName & msLOCKED_TAG
+                    End If
                     lstAvailable.Items.Add(New valueDescriptionPair(sNameValue, sDisplayName))
                     ' Cleared so the empty-name check for the next item starts from an empty
                     ' value.

@@ -106,6 +106,18 @@ Public Class ScreenTests
         Assert.Equal("locked", goPlayListXML.SelectSingleNode("playlist/playlist[@name='standard']/item[.='wireless']/@status").Value)
         lstAnswer(DialogResult.Yes, Sub() oForm.btnRestore.PerformClick())
         Assert.Equal("welcome,processor,graphics", sItems())
+
+        goPlayListXML.SelectSingleNode("playlist/playlist[@name='standard']/availableContent/item[.='wireless']/@status").Value = "locked"
+        oForm.cmbPlaylist.SelectedIndex = 1
+        oForm.cmbPlaylist.SelectedIndex = 0
+        oForm.lstAvailable.SelectedIndex = 3
+        giSecurityLevel = enumSecurityLevel.retailerHQ
+        Try
+            Assert.Single(lstAnswer(DialogResult.OK, Sub() oForm.btnAdd.PerformClick()))
+            Assert.Equal("welcome,processor,graphics", sItems())
+        Finally
+            giSecurityLevel = enumSecurityLevel.admin
+        End Try
     End Sub
 
     <Fact>
