@@ -101,7 +101,7 @@ namespace DetectionEngine.Core.OperatingSystem
 
         /// <summary>
         /// Reads the running process's environment on every call. Versions it does not recognise,
-        /// such as NT 6.3 and later, give Unknown.
+        /// such as NT 6.2 and later, give Unknown.
         /// </summary>
         public static OSVersion GetOSVersion()
         {
@@ -149,9 +149,9 @@ namespace DetectionEngine.Core.OperatingSystem
                                 case 0:
                                     return OSVersion.WindowsVista;
                                 case 1:
-                                    return OSVersion.Windows2008;
-                                case 2:
                                     return OSVersion.Windows7;
+                                case 2:
+                                    return OSVersion.Unknown;
                             }
                             break;
                     }
